@@ -1,0 +1,203 @@
+using System;
+
+namespace briraren
+{
+    /// <summary>
+    /// Holds the enum of field data types and three lookups that turn one into a type name for
+    /// generated code, each lookup with its own table.
+    /// </summary>
+    public class dataTypes
+    {
+        /// <summary>
+        /// The three lookups switch on each name below, so a new member needs a case in each, or
+        /// the first two return null for it and the third returns "string".
+        /// </summary>
+        public enum dataType
+        {
+            texto, 
+            cadena, 
+            entero, 
+            enteroSingle, 
+            enteroLargo, 
+            decimalx, 
+            doble, 
+            fecha, 
+            fechaLarga, 
+            booleano, 
+            blob, 
+            varchar, 
+            guid, 
+            moneda, 
+            imagen, 
+            documento
+        }
+        
+        public dataTypes()
+        {
+        }
+        
+        /// <summary>
+        /// Returns the type name for the "integer"/"date" naming scheme. Every enum member except
+        /// imagen and documento has a case; those two reach the default and get null, so callers
+        /// must handle a null name.
+        /// </summary>
+        public static string dataTypeInTemplate(dataTypes.dataType tipo)
+        {
+            string result;
+            switch (tipo)
+            {
+                case dataTypes.dataType.texto:
+                    result = "string";
+                    break;
+                case dataTypes.dataType.cadena:
+                    result = "string";
+                    break;
+                case dataTypes.dataType.entero:
+                    result = "integer";
+                    break;
+                case dataTypes.dataType.enteroSingle:
+                    result = "integer";
+                    break;
+                case dataTypes.dataType.enteroLargo:
+                    result = "integer";
+                    break;
+                case dataTypes.dataType.decimalx:
+                    result = "decimal";
+                    break;
+                case dataTypes.dataType.doble:
+                    result = "double";
+                    break;
+                case dataTypes.dataType.fecha:
+                    result = "date";
+                    break;
+                case dataTypes.dataType.fechaLarga:
+                    result = "date";
+                    break;
+                case dataTypes.dataType.booleano:
+                    result = "boolean";
+                    break;
+                case dataTypes.dataType.blob:
+                    result = "string";
+                    break;
+                case dataTypes.dataType.varchar:
+                    result = "string";
+                    break;
+                // guid maps to "integer" here and in both other lookups, not to a string type;
+                // code that expects a text value for a guid field will not get one.
+                case dataTypes.dataType.guid:
+                    result = "integer";
+                    break;
+                case dataTypes.dataType.moneda:
+                    result = "double";
+                    break;
+                default: 
+                    result = null;
+                    break;
+            }
+            return result;
+        }
+        
+        /// <summary>
+        /// Same lookup with C#-style names such as int, long and bool. It differs from
+        /// dataTypeInTemplate only in its returned names; imagen and documento still give null.
+        /// </summary>
+        public static string dataTypeInTemplateCS(dataTypes.dataType tipo)
+        {
+            string result;
+            switch (tipo)
+            {
+                case dataTypes.dataType.texto:
+                    result = "string";
+                    break;
+                case dataTypes.dataType.cadena:
+                    result = "string";
+                    break;
+                case dataTypes.dataType.entero:
+                    result = "int";
+                    break;
+                case dataTypes.dataType.enteroSingle:
+                    result = "int";
+                    break;
+                case dataTypes.dataType.enteroLargo:
+                    result = "long";
+                    break;
+                // decimalx maps to "float" in this table but to "decimal" in the other two, so one
+                // field can get different generated types depending on the lookup used.
+                case dataTypes.dataType.decimalx:
+                    result = "float";
+                    break;
+                case dataTypes.dataType.doble:
+                    result = "double";
+                    break;
+                // Date fields still give "date" here, not a C# type name, so this table does not
+                // return only C# keywords.
+                case dataTypes.dataType.fecha:
+                    result = "date";
+                    break;
+                case dataTypes.dataType.fechaLarga:
+                    result = "date";
+                    break;
+                case dataTypes.dataType.booleano:
+                    result = "bool";
+                    break;
+                case dataTypes.dataType.blob:
+                    result = "string";
+                    break;
+                case dataTypes.dataType.varchar:
+                    result = "string";
+                    break;
+                case dataTypes.dataType.guid:
+                    result = "integer";
+                    break;
+                case dataTypes.dataType.moneda:
+                    result = "double";
+                    break;
+                default: 
+                    result = null;
+                    break;
+            }
+            return result;
+        }
+        
+        /// <summary>
+        /// Variant using framework names such as Int32 and Int64. Unlike the other two it never
+        /// returns null: any unlisted member, including imagen and documento, gets "string".
+        /// </summary>
+        public static string dataTypeInTemplateInC(dataTypes.dataType tipo)
+        {
+            switch (tipo)
+            {
+                case dataTypes.dataType.texto:
+                    return "string";
+                case dataTypes.dataType.cadena:
+                    return "string";
+                case dataTypes.dataType.entero:
+                    return "Int32";
+                case dataTypes.dataType.enteroSingle:
+                    return "Int32";
+                case dataTypes.dataType.enteroLargo:
+                    return "Int64";
+                case dataTypes.dataType.decimalx:
+                    return "decimal";
+                case dataTypes.dataType.doble:
+                    return "double";
+                case dataTypes.dataType.fecha:
+                    return "date";
+                case dataTypes.dataType.fechaLarga:
+                    return "date";
+                case dataTypes.dataType.booleano:
+                    return "bool";
+                case dataTypes.dataType.blob:
+                    return "string";
+                case dataTypes.dataType.varchar:
+                    return "string";
+                case dataTypes.dataType.guid:
+                    return "integer";
+                case dataTypes.dataType.moneda:
+                    return "double";
+                default: 
+                    return "string";
+            }
+        }
+    }
+}

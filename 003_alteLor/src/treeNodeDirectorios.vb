@@ -1,0 +1,8 @@
+''' <summary>
+''' Adds no data of its own; only its class sets it apart.
+''' </summary>
+Public Class treeNodeDirectorios
+    Inherits treeNodeEspecial
+
+
+End Class
