@@ -1,4 +1,5 @@
 using System;
+using System.IO;
 using System.Xml.Serialization;
 
 namespace briraren
@@ -139,19 +140,27 @@ namespace briraren
         }
         
         /// <summary>
-        /// Empty body; the call writes nothing.
+        /// Writes this project to nombreArchivo with XmlSerializer, replacing any file of that name.
         /// </summary>
         public void grabarProyecto(string nombreArchivo)
         {
+            XmlSerializer serializador = new XmlSerializer(typeof(proyectos));
+            using (FileStream fs = new FileStream(nombreArchivo, FileMode.Create))
+            {
+                serializador.Serialize(fs, this);
+            }
         }
         
         /// <summary>
-        /// Always returns null whatever the file name, so callers must handle a null project.
+        /// Reads the project saved in nombreArchivo; the project it is called on is left as it is.
         /// </summary>
         public briraren.proyectos cargarProyecto(string nombreArchivo)
         {
-            briraren.proyectos result = null;
-            return result;
+            XmlSerializer serializador = new XmlSerializer(typeof(proyectos));
+            using (FileStream fs = new FileStream(nombreArchivo, FileMode.Open))
+            {
+                return (briraren.proyectos)serializador.Deserialize(fs);
+            }
         }
     }
 }
