@@ -143,22 +143,22 @@ Public Class dbUtilAccess
                         cado.nombre = dtRemoto.Rows(x).Item("COLUMN_NAME").ToString
                         Try
                             ' DATA_TYPE arrives as a number and is compared as text. Unknown codes
-                            ' fall back to houtil, the same as 129, 130 and 7.
+                            ' fall back to cadena, the same as 129, 130 and 7.
                             Select Case dtRemoto.Rows(x).Item("DATA_TYPE").ToString
                                 Case "129", "130", "7"
-                                    cado.tipo = briraren.dataTypes.dataType.houtil
+                                    cado.tipo = briraren.dataTypes.dataType.cadena
                                 Case "3"
                                     cado.tipo = briraren.dataTypes.dataType.entero
                                 Case "4"
-                                    cado.tipo = briraren.dataTypes.dataType.decimical
+                                    cado.tipo = briraren.dataTypes.dataType.decimalx
                                 Case "5"
                                     cado.tipo = briraren.dataTypes.dataType.doble
                                 Case "135"
-                                    cado.tipo = briraren.dataTypes.dataType.fechora
+                                    cado.tipo = briraren.dataTypes.dataType.fecha
                                 Case "11"
-                                    cado.tipo = briraren.dataTypes.dataType.boleano
+                                    cado.tipo = briraren.dataTypes.dataType.booleano
                                 Case Else
-                                    cado.tipo = briraren.dataTypes.dataType.houtil
+                                    cado.tipo = briraren.dataTypes.dataType.cadena
                             End Select
                         Catch ex As Exception
 

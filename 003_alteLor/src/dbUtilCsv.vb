@@ -1,5 +1,4 @@
 Imports System.Data.Common
-Imports MySql.Data.MySqlClient
 
 Public Class dbUtilCsv
     Public padre As Form
@@ -141,11 +140,11 @@ Public Class dbUtilCsv
                             Case "3"
                                 campox.tipo = briraren.dataTypes.dataType.entero
                             Case "4"
-                                campox.tipo = briraren.dataTypes.dataType.decimal
+                                campox.tipo = briraren.dataTypes.dataType.decimalx
                             Case "5"
                                 campox.tipo = briraren.dataTypes.dataType.doble
                             Case "135"
-                                campox.tipo = briraren.dataTypes.dataType.dateTime
+                                campox.tipo = briraren.dataTypes.dataType.fecha
                             Case "11"
                                 campox.tipo = briraren.dataTypes.dataType.booleano
                             Case Else

@@ -154,7 +154,7 @@ Public Class dbUtilExcel
                             Case "4"
                                 campox.tipo = briraren.dataTypes.dataType.enteroLargo
                             Case "5"
-                                campox.tipo = briraren.dataTypes.dataType.real
+                                campox.tipo = briraren.dataTypes.dataType.doble
                             Case "135"
                                 campox.tipo = briraren.dataTypes.dataType.fecha
                             Case "11"

@@ -196,6 +196,7 @@ Public Class dsn
             proyectoActual.tipoBd = listItemSeleccionado.tipoBd
             Dim bd As New OleDbConnection
             Dim Registro As New briraren.tabla
+            Dim dbu As New dbUtilAccess
             Try
 
                 ' Each later step has its own Try, so a failure here still lets the project file
@@ -229,7 +230,7 @@ Public Class dsn
                 pg1.Maximum = proyectoActual.tablas.Count - 1
                 pg1.Value = 0
                 For Each t As tabla In proyectoActual.tablas
-                    dbStructure.GetKeys(bd, t)
+                    dbu.GetKeys(bd, t)
                     pg1.Value += 1
                     labProgreso.Text = t.nombre
                 Next
@@ -238,7 +239,7 @@ Public Class dsn
             End Try
 
             Try
-                dbStructure.getForeignKeysForProyect(bd)
+                dbu.getForeignKeysForProyect(bd)
             Catch ex As Exception
 
             End Try
@@ -318,15 +319,15 @@ Public Class dsn
                         campox.tipo = briraren.dataTypes.dataType.entero
 
                     ElseIf rf = "4" Then
-                        campox.tipo = briraren.dataTypes.dataType.real
+                        campox.tipo = briraren.dataTypes.dataType.decimalx
 
                     ElseIf rf = "5" Then
                         campox.tipo = briraren.dataTypes.dataType.doble
 
                     ElseIf rf = "135" Then
-                        campox.tipo = briraren.dataTypes.dataType.fechahora
+                        campox.tipo = briraren.dataTypes.dataType.fecha
                     ElseIf rf = "11" Then
-                        campox.tipo = briraren.dataTypes.dataType.bool
+                        campox.tipo = briraren.dataTypes.dataType.booleano
                     Else
                         campox.tipo = briraren.dataTypes.dataType.cadena
                     End If

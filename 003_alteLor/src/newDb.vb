@@ -7,7 +7,7 @@ Public Class newDb
     ''' Appends one line and scrolls the log to the end. After the append the text is never empty,
     ''' so the caret index is at least zero.
     ''' </summary>
-    Private Sub cambiarTexto(ByVal cadena As String)
+    Friend Sub cambiarTexto(ByVal cadena As String)
 
         rt1.Text += cadena + System.Environment.NewLine
         rt1.Focus()

@@ -149,6 +149,14 @@ Public Class util
   End Sub
 
   ''' <summary>
+  ''' Fills the list with the names of briraren.dbTypes.dbType in their order, so that an item's
+  ''' position is the engine's number.
+  ''' </summary>
+  Public Shared Sub fillObjectWithEnum(ByVal lista As ListBox)
+    lista.Items.AddRange([Enum].GetNames(GetType(dbTypes.dbType)))
+  End Sub
+
+  ''' <summary>
   ''' Returns the SerialNumber of the first Win32_OperatingSystem instance, or "" if the WMI query
   ''' throws.
   ''' </summary>
