@@ -109,4 +109,27 @@ Public Class Form1
             End Try
         Next
     End Sub
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        cargarProyectos()
+    End Sub
+
+    ''' <summary>
+    ''' newDb saves the new project and then reloads this list through padre.
+    ''' </summary>
+    Private Sub NuevoProyectoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuevoProyectoToolStripMenuItem1.Click
+        Dim f As New newDb
+        f.padre = Me
+        f.ShowDialog()
+    End Sub
+
+    Private Sub lvProyectos_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvProyectos.SelectedIndexChanged
+        If lvProyectos.SelectedItems.Count > 0 Then
+            ctes.proyectoActual = CType(lvProyectos.SelectedItems(0), listViewProyectos).datosProyecto
+        End If
+    End Sub
+
+    Private Sub Menu_tSql_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_tSql.Click
+        util.tSql()
+    End Sub
 End Class

@@ -1,3 +1,4 @@
+Imports System.Runtime.ExceptionServices
 Imports MySql.Data.MySqlClient
 Imports Xunit
 
@@ -30,5 +31,41 @@ Friend Module baseDePruebas
                 "CREATE TABLE pedidos (numero BIGINT NOT NULL PRIMARY KEY, cliente INT NOT NULL, importe DECIMAL(10,2) NULL)"
             Call New MySqlCommand(sql, cnn).ExecuteNonQuery()
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' An empty proyectos folder beside the program.
+    ''' </summary>
+    Public Sub vaciarProyectos()
+        If IO.Directory.Exists(util.ubicacionProyectos) Then
+            IO.Directory.Delete(util.ubicacionProyectos, True)
+        End If
+        IO.Directory.CreateDirectory(util.ubicacionProyectos)
+    End Sub
+
+    ''' <summary>
+    ''' Runs abrir, which shows a T modally, and drives that dialog with accion from inside its
+    ''' modal loop. The dialog is closed afterwards, and what accion threw is thrown here.
+    ''' </summary>
+    Public Sub conDialogo(Of T As Form)(ByVal abrir As Action, ByVal accion As Action(Of T))
+        Dim fallo As ExceptionDispatchInfo = Nothing
+        Dim alAbrirse As EventHandler = Nothing
+        alAbrirse = Sub(s, e)
+                        RemoveHandler Application.Idle, alAbrirse
+                        Try
+                            accion(Application.OpenForms.OfType(Of T)().First())
+                        Catch ex As Exception
+                            fallo = ExceptionDispatchInfo.Capture(ex)
+                        Finally
+                            For Each dialogo As T In Application.OpenForms.OfType(Of T)().ToList()
+                                dialogo.Close()
+                            Next
+                        End Try
+                    End Sub
+        AddHandler Application.Idle, alAbrirse
+        abrir()
+        If fallo IsNot Nothing Then
+            fallo.Throw()
+        End If
     End Sub
 End Module

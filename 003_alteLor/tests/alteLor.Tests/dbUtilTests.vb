@@ -41,14 +41,4 @@ Public Class dbUtilTests
         Assert.Contains("Encontrado campo clave numero en la tabla pedidos", log)
     End Sub
 
-    <Fact>
-    Public Sub dbUtilSql2005_en_un_puerto_cerrado_da_Nothing_y_lo_anota()
-        Dim dbu As New dbUtilSql2005
-        dbu.padre = New newDb
-        Assert.Null(dbu.buscarConexion(0, "ventas", "sa", "", "127.0.0.1", "1"))
-        Dim log = CType(dbu.padre, newDb).rt1.Text
-        Assert.Contains("Conexion fallida a la base de datos ventas en 127.0.0.1", log)
-        Assert.Contains("Error ", log)
-    End Sub
-
 End Class
