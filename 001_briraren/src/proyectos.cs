@@ -36,6 +36,7 @@ namespace briraren
         /// </summary>
         private string s_clave;
         private string s_servidor;
+        private string s_nombreDns;
         private tablaCollection s_tablas;
         private foreignKeyCollection s_ForeignKeys;
         /// <summary>
@@ -56,6 +57,7 @@ namespace briraren
             this.s_usuario = "";
             this.s_clave = "";
             this.s_servidor = "";
+            this.s_nombreDns = "";
             this.s_tablas = new tablaCollection();
             this.s_ForeignKeys = new foreignKeyCollection();
         }
@@ -122,6 +124,14 @@ namespace briraren
         {
             get { return this.s_servidor; }
             set { this.s_servidor = value; }
+        }
+        /// <summary>
+        /// Nombre del origen de datos (DSN) del que se tomó el proyecto
+        /// </summary>
+        public string nombreDns
+        {
+            get { return this.s_nombreDns; }
+            set { this.s_nombreDns = value; }
         }
         /// <summary>
         /// Tablas del proyecto

@@ -38,7 +38,7 @@ Partial Public Class Form1
         ctes.proyectoActual.clave = txtclave.Text
         ctes.proyectoActual.servidor = txtServidor.Text
         ctes.proyectoActual.directorioAplicacion = txtDirectorioAplicacion.Text
-        ctes.proyectoActual.directorio = txtdirectorio.Text
+        ctes.proyectoActual.database = txtdirectorio.Text
 
         Dim fichero As String
         fichero = New String("")
@@ -246,7 +246,7 @@ Partial Public Class Form1
     Private Sub cargarDatos()
         txtnombre.Text = ctes.proyectoActual.nombre
         txtclave.Text = ctes.proyectoActual.clave.ToString
-        txtdirectorio.Text = ctes.proyectoActual.directorio.ToString
+        txtdirectorio.Text = ctes.proyectoActual.database.ToString
         txtDirectorioAplicacion.Text = ctes.proyectoActual.directorioAplicacion.ToString
         txtDsn.Text = ctes.proyectoActual.nombreDns.ToString
         txtnombre.Text = ctes.proyectoActual.nombre.ToString
@@ -282,7 +282,7 @@ Partial Public Class Form1
             borrarDatosProyectoActual()
             '
             'ponemos los txt en blanco para rellenarlos con los datos del proyecto ya guradados partiendo en blanco.
-            ctes.proyectoActual.directorio = f.listItemSeleccionado.database.ToString
+            ctes.proyectoActual.database = f.listItemSeleccionado.database.ToString
             ctes.proyectoActual.nombreDns = f.listItemSeleccionado.Text
             ctes.proyectoActual.nombre = f.listItemSeleccionado.Text
             ctes.proyectoActual.tipoBd = f.listItemSeleccionado.tipoBd
@@ -313,7 +313,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub borrarDatosProyectoActual()
-        ctes.proyectoActual.directorio = ""
+        ctes.proyectoActual.database = ""
         ctes.proyectoActual.nombreDns = ""
         ctes.proyectoActual.nombre = ""
         ctes.proyectoActual.tipoBd = -1
@@ -397,7 +397,7 @@ Partial Public Class Form1
             Case eTipoBd.access
 
                 par = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
-                       ctes.proyectoActual.directorio & _
+                       ctes.proyectoActual.database & _
                        ";User Id=" & txtusuario.Text & _
                        ";Password=" & txtclave.Text & ";"
                 conn.ConnectionString = par
@@ -469,21 +469,21 @@ Partial Public Class Form1
                 Try
                     dat = dt.Rows(i).Item("DATA_TYPE").ToString
                     ' The code is compared in its string form, and any code not listed falls back
-                    ' to unicodeString.
+                    ' to cadena.
                     If dat = "129" OrElse dat = "130" OrElse dat = "7" Then
-                        cam.tipo = briraren.dataTypes.dataType.unicodeString
+                        cam.tipo = briraren.dataTypes.dataType.cadena
                     ElseIf dat = "3" Then
-                        cam.tipo = briraren.dataTypes.dataType.int32
+                        cam.tipo = briraren.dataTypes.dataType.entero
                     ElseIf dat = "4" Then
-                        cam.tipo = briraren.dataTypes.dataType.[double]
+                        cam.tipo = briraren.dataTypes.dataType.doble
                     ElseIf (dat = "5") Then
-                        cam.tipo = briraren.dataTypes.dataType.money
+                        cam.tipo = briraren.dataTypes.dataType.moneda
                     ElseIf (dat = "135") Then
-                        cam.tipo = briraren.dataTypes.dataType.datetime
+                        cam.tipo = briraren.dataTypes.dataType.fecha
                     ElseIf (dat = "11") Then
-                        cam.tipo = briraren.dataTypes.dataType.[boolean]
+                        cam.tipo = briraren.dataTypes.dataType.booleano
                     Else
-                        cam.tipo = briraren.dataTypes.dataType.unicodeString
+                        cam.tipo = briraren.dataTypes.dataType.cadena
                     End If
                 Catch ex As Exception
                 End Try
@@ -518,7 +518,7 @@ Partial Public Class Form1
         ctes.proyectoActual.clave = txtclave.Text
         ctes.proyectoActual.servidor = txtServidor.Text
         ctes.proyectoActual.directorioAplicacion = txtDirectorioAplicacion.Text
-        ctes.proyectoActual.directorio = txtdirectorio.Text
+        ctes.proyectoActual.database = txtdirectorio.Text
 
         Dim fichero As String
         fichero = New String("")

@@ -1,0 +1,135 @@
+Imports Microsoft.Win32
+Imports Xunit
+
+' The forms share one display and ctes.proyectoActual, so the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class Form1Tests
+
+    Private Shared Function carpetaVacia(ByVal nombre As String) As String
+        Dim ruta As String = IO.Path.Combine(Application.StartupPath, nombre)
+        If IO.Directory.Exists(ruta) Then
+            IO.Directory.Delete(ruta, True)
+        End If
+        IO.Directory.CreateDirectory(ruta)
+        Return ruta
+    End Function
+
+    ''' <summary>
+    ''' Form1 shown over the project ventas (tables clientes and pedidos) and these templates.
+    ''' </summary>
+    Private Shared Function formConProyecto(ByVal ParamArray plantillas() As String) As Form1
+        Dim p As New briraren.proyectos
+        p.nombre = "ventas"
+        p.database = "/datos/ventas"
+        p.nombreDns = "ventasDsn"
+        p.tipoBd = 2
+        For Each tabla As String() In {New String() {"clientes", "id", "nombre"}, New String() {"pedidos", "numero"}}
+            Dim t As New briraren.tabla
+            t.nombre = tabla(0)
+            For Each nombre As String In tabla.Skip(1)
+                Dim c As New briraren.campo
+                c.nombre = nombre
+                t.campos.Add(c)
+            Next
+            p.tablas.Add(t)
+        Next
+        p.grabarProyecto(IO.Path.Combine(carpetaVacia("proyectos"), "ventas.proy"))
+        Dim rutaPlantillas As String = carpetaVacia("plantillasSimples")
+        For i As Integer = 0 To plantillas.Length - 1
+            IO.File.WriteAllText(IO.Path.Combine(rutaPlantillas, "plantilla" & i & ".txt"), plantillas(i))
+        Next
+        Dim f As New Form1
+        f.Show()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub al_empezar_lista_los_proyectos_y_las_plantillas()
+        Using f = formConProyecto("{{proyecto.nombre}}")
+            Assert.Equal("ventas.proy", Assert.Single(f.lvProyectos.Items.Cast(Of ListViewItem)()).Text)
+            Assert.Equal("plantilla0.txt", Assert.Single(f.lArchivosSimple.Items.Cast(Of ListViewItem)()).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub elegir_un_proyecto_llena_los_campos_y_el_arbol()
+        Using f = formConProyecto()
+            f.lvProyectos.Items(0).Selected = True
+            Assert.Equal("ventas", f.txtnombre.Text)
+            Assert.Equal("/datos/ventas", f.txtdirectorio.Text)
+            Assert.Equal("ventasDsn", f.txtDsn.Text)
+            Assert.Equal(2, f.cmbTipos.SelectedIndex)
+            Assert.Equal({"clientes", "pedidos"}, f.t1.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+            Assert.Equal({"id", "nombre"}, f.t1.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+
+            f.TabControl1.SelectedTab = f.TabPage2
+            f.t1.SelectedNode = f.t1.Nodes(0).Nodes(1)
+            Assert.Same(ctes.proyectoActual.tablas(0).campos(1), f.p1.SelectedObject)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub guardar_el_proyecto_actual_reescribe_su_archivo()
+        Using f = formConProyecto()
+            f.lvProyectos.Items(0).Selected = True
+            f.txtnombre.Text = "ventas2"
+            f.cmbTipos.SelectedIndex = -1
+            f.MenuItem5.PerformClick()
+            Dim guardado = New briraren.proyectos().cargarProyecto(IO.Path.Combine(Application.StartupPath, "proyectos", "ventas.proy"))
+            Assert.Equal("ventas2", guardado.nombre)
+            Assert.Equal(-1, guardado.tipoBd)
+            Assert.Equal(2, guardado.tablas.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Button2_anade_cada_plantilla_marcada_y_una_que_no_compila_no_anade_nada()
+        Using f = formConProyecto("Proyecto {{proyecto.nombre}}: {{#each proyecto.tablas}}{{nombre}} {{/each}}", "{{#each proyecto.tablas}}{{nombre}}")
+            f.lvProyectos.Items(0).Selected = True
+            f.TabControl1.SelectedTab = f.TabPage3
+            For Each plantilla As ListViewItem In f.lArchivosSimple.Items
+                plantilla.Checked = True
+            Next
+            f.Button2.PerformClick()
+            Assert.Equal("Proyecto ventas: clientes pedidos ", f.rt1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub dsn_lista_los_origenes_ODBC_y_elegir_uno_llena_sus_campos()
+        Const lista As String = "SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources"
+        Dim listasNuevas = {Registry.LocalMachine, Registry.CurrentUser}.Where(Function(raiz) raiz.OpenSubKey(lista) Is Nothing).ToList()
+        Registry.CurrentUser.CreateSubKey(lista).Close()
+        ' Closing each key writes it out, as an ODBC administrator would have.
+        Using origenes = Registry.LocalMachine.CreateSubKey(lista)
+            origenes.SetValue("pruebaDsn", "MySQL ODBC 3.51 Driver")
+        End Using
+        Using origen = Registry.LocalMachine.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\pruebaDsn")
+            origen.SetValue("driver", "C:\WINDOWS\System32\myodbc3.dll")
+            origen.SetValue("DATABASE", "ventas")
+            origen.SetValue("SERVER", "127.0.0.1")
+            origen.SetValue("UID", "backend")
+            origen.SetValue("PWD", "secreto")
+        End Using
+        Try
+            Using d As New dsn
+                d.Show()
+                Dim elegido = d.ListView1.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "pruebaDsn")
+                elegido.Selected = True
+                Assert.Equal(1, CType(elegido, listviewDsn).tipoBd)
+                Assert.Equal("ventas", d.txtdirectorio.Text)
+                Assert.Equal("127.0.0.1", d.txtServidor.Text)
+                Assert.Equal("backend", d.txtusuario.Text)
+                Assert.Equal("secreto", d.txtclave.Text)
+            End Using
+        Finally
+            Registry.LocalMachine.OpenSubKey(lista, True).DeleteValue("pruebaDsn")
+            Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\ODBC\ODBC.INI\pruebaDsn")
+            For Each raiz As RegistryKey In listasNuevas
+                raiz.DeleteSubKeyTree(lista)
+            Next
+        End Try
+    End Sub
+
+End Class
