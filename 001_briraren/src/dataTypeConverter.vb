@@ -3,8 +3,8 @@ Imports System.ComponentModel
 Namespace briraren
 
 ''' <summary>
-''' Maps data type names shown in a property grid to numeric codes; only "entero" (code 130) is
-''' mapped in both directions.
+''' Maps the data type names shown in a property grid to numeric codes and back; "entero" is
+''' code 130.
 ''' </summary>
 Public Class dataTypeConverter
 
@@ -22,15 +22,40 @@ Public Class dataTypeConverter
 
     Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
         If TypeOf value Is String Then
-            ' Any string other than "entero", and any non-string value, converts to code 0.
+            ' Each offered name has its own code, its ADO type code but for "entero"; any other
+            ' string converts to code 0, and an integer is already a code.
             Select Case value
                 Case "entero"
                     Return 130
+                Case "doble"
+                    Return 5
+                Case "fecha"
+                    Return 7
+                Case "fechaLarga"
+                    Return 135
+                Case "cadena"
+                    Return 129
+                Case "enteroCorto"
+                    Return 2
+                Case "enteroLargo"
+                    Return 20
+                Case "decimalx"
+                    Return 14
+                Case "booleano"
+                    Return 11
+                Case "blob"
+                    Return 205
+                Case "varchar"
+                    Return 200
+                Case "texto"
+                    Return 201
+                Case "guid"
+                    Return 72
                 Case Else
                     Return 0
             End Select
         Else
-            Return 0
+            Return value
         End If
     End Function 'ConvertFrom
 
@@ -38,10 +63,34 @@ Public Class dataTypeConverter
     Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
 
         If destinationType Is GetType(String) Then
-            ' Only 130 maps back to "entero"; every other value shows the same fixed text.
+            ' Each code maps back to its name; any other value shows the same fixed text.
             Select Case value
                 Case "130"
                     Return "entero"
+                Case "5"
+                    Return "doble"
+                Case "7"
+                    Return "fecha"
+                Case "135"
+                    Return "fechaLarga"
+                Case "129"
+                    Return "cadena"
+                Case "2"
+                    Return "enteroCorto"
+                Case "20"
+                    Return "enteroLargo"
+                Case "14"
+                    Return "decimalx"
+                Case "11"
+                    Return "booleano"
+                Case "205"
+                    Return "blob"
+                Case "200"
+                    Return "varchar"
+                Case "201"
+                    Return "texto"
+                Case "72"
+                    Return "guid"
                 Case Else
                     Return "jkjkjk"
             End Select

@@ -82,10 +82,8 @@ namespace briraren
                 case dataTypes.dataType.varchar:
                     result = "string";
                     break;
-                // guid maps to "integer" here and in both other lookups, not to a string type;
-                // code that expects a text value for a guid field will not get one.
                 case dataTypes.dataType.guid:
-                    result = "integer";
+                    result = "Guid";
                     break;
                 case dataTypes.dataType.moneda:
                     result = "double";
@@ -121,21 +119,17 @@ namespace briraren
                 case dataTypes.dataType.enteroLargo:
                     result = "long";
                     break;
-                // decimalx maps to "float" in this table but to "decimal" in the other two, so one
-                // field can get different generated types depending on the lookup used.
                 case dataTypes.dataType.decimalx:
-                    result = "float";
+                    result = "decimal";
                     break;
                 case dataTypes.dataType.doble:
                     result = "double";
                     break;
-                // Date fields still give "date" here, not a C# type name, so this table does not
-                // return only C# keywords.
                 case dataTypes.dataType.fecha:
-                    result = "date";
+                    result = "DateTime";
                     break;
                 case dataTypes.dataType.fechaLarga:
-                    result = "date";
+                    result = "DateTime";
                     break;
                 case dataTypes.dataType.booleano:
                     result = "bool";
@@ -147,7 +141,7 @@ namespace briraren
                     result = "string";
                     break;
                 case dataTypes.dataType.guid:
-                    result = "integer";
+                    result = "Guid";
                     break;
                 case dataTypes.dataType.moneda:
                     result = "double";
@@ -182,9 +176,9 @@ namespace briraren
                 case dataTypes.dataType.doble:
                     return "double";
                 case dataTypes.dataType.fecha:
-                    return "date";
+                    return "DateTime";
                 case dataTypes.dataType.fechaLarga:
-                    return "date";
+                    return "DateTime";
                 case dataTypes.dataType.booleano:
                     return "bool";
                 case dataTypes.dataType.blob:
@@ -192,7 +186,7 @@ namespace briraren
                 case dataTypes.dataType.varchar:
                     return "string";
                 case dataTypes.dataType.guid:
-                    return "integer";
+                    return "Guid";
                 case dataTypes.dataType.moneda:
                     return "double";
                 default: 

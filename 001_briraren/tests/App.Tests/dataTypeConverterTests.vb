@@ -5,12 +5,17 @@ Namespace briraren
     Public Class dataTypeConverterTests
 
         <Fact>
-        Public Sub entero_se_convierte_en_130_y_vuelve()
+        Public Sub cada_nombre_ofrecido_se_convierte_en_su_codigo_y_vuelve()
             Dim c As New dataTypeConverter
             Assert.Equal(130, c.ConvertFrom("entero"))
-            Assert.Equal(0, c.ConvertFrom("doble"))
-            Assert.Equal("entero", c.ConvertTo(130, GetType(String)))
-            Assert.Equal("jkjkjk", c.ConvertTo(7, GetType(String)))
+            For Each nombre As String In c.GetStandardValues(Nothing)
+                Dim codigo = c.ConvertFrom(nombre)
+                Assert.NotEqual(0, codigo)
+                Assert.Equal(nombre, c.ConvertTo(codigo, GetType(String)))
+            Next
+            Assert.Equal(7, c.ConvertFrom(7))
+            Assert.Equal(0, c.ConvertFrom("otro"))
+            Assert.Equal("jkjkjk", c.ConvertTo(999, GetType(String)))
         End Sub
 
         <Fact>

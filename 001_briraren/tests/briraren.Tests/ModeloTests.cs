@@ -61,7 +61,12 @@ namespace briraren.Tests
         {
             Assert.Equal("integer", dataTypes.dataTypeInTemplate(dataTypes.dataType.entero));
             Assert.Null(dataTypes.dataTypeInTemplate(dataTypes.dataType.imagen));
-            Assert.Equal("float", dataTypes.dataTypeInTemplateCS(dataTypes.dataType.decimalx));
+            Assert.Equal("decimal", dataTypes.dataTypeInTemplateCS(dataTypes.dataType.decimalx));
+            Assert.Equal("DateTime", dataTypes.dataTypeInTemplateCS(dataTypes.dataType.fecha));
+            Assert.Equal("Guid", dataTypes.dataTypeInTemplateCS(dataTypes.dataType.guid));
+            Assert.Equal("DateTime", dataTypes.dataTypeInTemplateInC(dataTypes.dataType.fechaLarga));
+            Assert.Equal("Guid", dataTypes.dataTypeInTemplateInC(dataTypes.dataType.guid));
+            Assert.Equal("Guid", dataTypes.dataTypeInTemplate(dataTypes.dataType.guid));
             Assert.Null(dataTypes.dataTypeInTemplateCS(dataTypes.dataType.documento));
             Assert.Equal("Int64", dataTypes.dataTypeInTemplateInC(dataTypes.dataType.enteroLargo));
             Assert.Equal("string", dataTypes.dataTypeInTemplateInC(dataTypes.dataType.imagen));
