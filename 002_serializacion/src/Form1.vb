@@ -47,12 +47,10 @@ Partial Public Class Form1
 
             .DefaultExt = ctes.extensionProyectos
             .InitialDirectory = ubicacionProyectos
-            .ShowDialog()
-            fichero = .FileName
+            If .ShowDialog() = DialogResult.OK Then fichero = .FileName
         End With
 
-        ' Only a non-empty FileName leads to a write, and any failure while writing is dropped
-        ' without notice.
+        ' Only a file chosen in the dialog is written, and a failure while writing is shown.
         If fichero <> "" Then
             Try
 
@@ -63,7 +61,7 @@ Partial Public Class Form1
                 mySerializer.Serialize(myFileStream, ctes.proyectoActual)
                 myFileStream.Close()
             Catch ex As Exception
-
+                MsgBox("No se ha podido guardar el proyecto: " & ex.Message)
             End Try
         End If
         ' The list is reloaded whether or not the write succeeded, so it always mirrors what is in
@@ -89,18 +87,17 @@ Partial Public Class Form1
         With OpenFileDialog1
             .DefaultExt = ctes.extensionProyectos
             .InitialDirectory = ubicacionProyectos
-            .ShowDialog()
-            fichero = .FileName
+            If .ShowDialog() = DialogResult.OK Then fichero = .FileName
         End With
 
         If fichero <> "" Then
             Try
                 Dim mySerializer As XmlSerializer = New XmlSerializer(GetType(briraren.proyectos))
-                Dim myFileStream As FileStream = New FileStream(fichero, FileMode.OpenOrCreate)
-                ' The loaded object replaces the current project; the text boxes are then refilled
-                ' from it, and the tree is not rebuilt here.
-                ctes.proyectoActual = CType(mySerializer.Deserialize(myFileStream), briraren.proyectos)
-                myFileStream.Close()
+                Using myFileStream As FileStream = New FileStream(fichero, FileMode.OpenOrCreate)
+                    ' The loaded object replaces the current project; the text boxes are then
+                    ' refilled from it, and the tree is not rebuilt here.
+                    ctes.proyectoActual = CType(mySerializer.Deserialize(myFileStream), briraren.proyectos)
+                End Using
                 cargarDatos()
             Catch ex As Exception
 
@@ -128,7 +125,7 @@ Partial Public Class Form1
 
     Public ReadOnly Property BinLocation() As String
         Get
-            Return System.IO.Path.Combine(Environment.GetFolderPath(Application.StartupPath), Application.ProductName)
+            Return Application.StartupPath
         End Get
     End Property
 
@@ -160,9 +157,9 @@ Partial Public Class Form1
             Dim proyecto As New briraren.proyectos
             Try
                 Dim mySerializer As XmlSerializer = New XmlSerializer(GetType(briraren.proyectos))
-                Dim myFileStream As FileStream = New FileStream(fichero, FileMode.OpenOrCreate)
-                proyecto = CType(mySerializer.Deserialize(myFileStream), briraren.proyectos)
-                myFileStream.Close()
+                Using myFileStream As FileStream = New FileStream(fichero, FileMode.OpenOrCreate)
+                    proyecto = CType(mySerializer.Deserialize(myFileStream), briraren.proyectos)
+                End Using
                 Dim lvi As New listViewProyectos
                 lvi.datosProyecto = proyecto
                 ' Only the file name, without folder, is shown, and this is what later becomes
@@ -204,8 +201,7 @@ Partial Public Class Form1
 
             .DefaultExt = ctes.extensionProyectos
             .InitialDirectory = ubicacionProyectos
-            .ShowDialog()
-            fichero = .FileName
+            If .ShowDialog() = DialogResult.OK Then fichero = .FileName
         End With
 
         If fichero <> "" Then
@@ -220,7 +216,7 @@ Partial Public Class Form1
                 mySerializer.Serialize(myFileStream, ctes.proyectoActual)
                 myFileStream.Close()
             Catch ex As Exception
-
+                MsgBox("No se ha podido guardar el proyecto: " & ex.Message)
             End Try
             cargarProyectos()
         End If
@@ -353,6 +349,7 @@ Partial Public Class Form1
             cargarCamposProyectoActual(conn, tab)
 
         Next
+        conn.Close()
 
         '
         'rellenamos el treeNode
@@ -470,15 +467,15 @@ Partial Public Class Form1
                     dat = dt.Rows(i).Item("DATA_TYPE").ToString
                     ' The code is compared in its string form, and any code not listed falls back
                     ' to cadena.
-                    If dat = "129" OrElse dat = "130" OrElse dat = "7" Then
+                    If dat = "129" OrElse dat = "130" Then
                         cam.tipo = briraren.dataTypes.dataType.cadena
                     ElseIf dat = "3" Then
                         cam.tipo = briraren.dataTypes.dataType.entero
-                    ElseIf dat = "4" Then
+                    ElseIf dat = "4" OrElse dat = "5" Then
                         cam.tipo = briraren.dataTypes.dataType.doble
-                    ElseIf (dat = "5") Then
+                    ElseIf (dat = "6") Then
                         cam.tipo = briraren.dataTypes.dataType.moneda
-                    ElseIf (dat = "135") Then
+                    ElseIf (dat = "135" OrElse dat = "7") Then
                         cam.tipo = briraren.dataTypes.dataType.fecha
                     ElseIf (dat = "11") Then
                         cam.tipo = briraren.dataTypes.dataType.booleano
@@ -528,15 +525,18 @@ Partial Public Class Form1
 
         If fichero <> "" Then
             Try
+                ' The project is serialized first, so a failure leaves the old file in place.
+                Dim mySerializer As XmlSerializer = New XmlSerializer(GetType(briraren.proyectos))
+                Dim myMemoryStream As New MemoryStream
+                mySerializer.Serialize(myMemoryStream, ctes.proyectoActual)
                 'borramos el anterior
 
                 System.IO.File.Delete(System.IO.Path.Combine(ubicacionProyectos, fichero))
-                Dim mySerializer As XmlSerializer = New XmlSerializer(GetType(briraren.proyectos))
                 Dim myFileStream As FileStream = New FileStream(System.IO.Path.Combine(ubicacionProyectos, fichero), FileMode.OpenOrCreate)
-                mySerializer.Serialize(myFileStream, ctes.proyectoActual)
+                myMemoryStream.WriteTo(myFileStream)
                 myFileStream.Close()
             Catch ex As Exception
-
+                MsgBox("No se ha podido guardar el proyecto: " & ex.Message)
             End Try
             cargarProyectos()
         Else

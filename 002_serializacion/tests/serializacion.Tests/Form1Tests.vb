@@ -44,6 +44,27 @@ Public Class Form1Tests
         Return f
     End Function
 
+    ''' <summary>
+    ''' Runs abrir and closes, from inside its modal loop, each dialog that it shows; gives how many
+    ''' there were.
+    ''' </summary>
+    Private Shared Function cerrarDialogos(ByVal abrir As Action) As Integer
+        Dim cerrados As Integer = 0
+        Dim alAbrirse As EventHandler = Sub(s, e)
+                                            For Each dialogo As Form In Application.OpenForms.Cast(Of Form)().Where(Function(d) d.Modal).ToList()
+                                                dialogo.Close()
+                                                cerrados += 1
+                                            Next
+                                        End Sub
+        AddHandler Application.Idle, alAbrirse
+        Try
+            abrir()
+        Finally
+            RemoveHandler Application.Idle, alAbrirse
+        End Try
+        Return cerrados
+    End Function
+
     <Fact>
     Public Sub al_empezar_lista_los_proyectos_y_las_plantillas()
         Using f = formConProyecto("{{proyecto.nombre}}")
@@ -80,8 +101,31 @@ Public Class Form1Tests
             Assert.Equal("ventas2", guardado.nombre)
             Assert.Equal(-1, guardado.tipoBd)
             Assert.Equal(2, guardado.tablas.Count)
+
+            ' A save that fails keeps the file as it was and says so.
+            ctes.proyectoActual.tablas(0).campos(0).tipo = CType(99, briraren.dataTypes.dataType)
+            Assert.Equal(1, cerrarDialogos(AddressOf f.MenuItem5.PerformClick))
+            Assert.Equal("ventas2", New briraren.proyectos().cargarProyecto(IO.Path.Combine(Application.StartupPath, "proyectos", "ventas.proy")).nombre)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub cancelar_los_dialogos_de_Abrir_Guardar_y_En_blanco_no_lee_ni_escribe()
+        Using f = formConProyecto()
+            Dim ruta As String = IO.Path.Combine(Application.StartupPath, "proyectos", "ventas.proy")
+            f.lvProyectos.Items(0).Selected = True
+            f.txtnombre.Text = "editado"
+            f.SaveFileDialog1.FileName = ruta
+            f.OpenFileDialog1.FileName = ruta
+            For Each menu As MenuItem In {f.MenuItem3, f.MenuItem4, f.MenuItem2}
+                Assert.Equal(1, cerrarDialogos(AddressOf menu.PerformClick))
+            Next
+            Assert.Equal("editado", f.txtnombre.Text)
+            Assert.Equal("ventas", New briraren.proyectos().cargarProyecto(ruta).nombre)
+            Assert.Equal("ventas.proy", ctes.proyectoActual.archivo)
+        End Using
+    End Sub
+
 
     <Fact>
     Public Sub Button2_anade_cada_plantilla_marcada_y_una_que_no_compila_no_anade_nada()
