@@ -278,7 +278,7 @@ Partial Public Class Form1
             borrarDatosProyectoActual()
             '
             'ponemos los txt en blanco para rellenarlos con los datos del proyecto ya guradados partiendo en blanco.
-            ctes.proyectoActual.database = f.listItemSeleccionado.database.ToString
+            ctes.proyectoActual.database = f.listItemSeleccionado.database
             ctes.proyectoActual.nombreDns = f.listItemSeleccionado.Text
             ctes.proyectoActual.nombre = f.listItemSeleccionado.Text
             ctes.proyectoActual.tipoBd = f.listItemSeleccionado.tipoBd

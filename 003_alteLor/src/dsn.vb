@@ -14,8 +14,8 @@ Public Class dsn
     End Sub
     ''' <summary>
     ''' System DSNs are read from HKLM with their connection details, then user DSNs from HKCU as
-    ''' names only. OpenSubKey returns Nothing for an absent key, so both ODBC Data Sources keys
-    ''' must exist.
+    ''' names only. OpenSubKey returns Nothing for an absent ODBC Data Sources key, which lists
+    ''' nothing.
     ''' </summary>
     Private Sub ReadODBCSNs()
         Dim rg_Reg As Microsoft.Win32.RegistryKey
@@ -26,7 +26,7 @@ Public Class dsn
         Dim ln As listviewDsn
         rg_Reg = Registry.LocalMachine
         rkest = rg_Reg.OpenSubKey(sKeyName)
-        Names = rkest.GetValueNames
+        Names = If(rkest?.GetValueNames, New String() {})
 
         Dim rg_StrName As String
         For Each Name1 In Names
@@ -109,7 +109,7 @@ Public Class dsn
             End Try
             ListView1.Items.Add(ln)
         Next
-        rkest.Close()
+        rkest?.Close()
         rg_Reg.Close()
 
         'y esto que ya estaba
@@ -118,12 +118,12 @@ Public Class dsn
         ' database or tipoBd.
         sKeyName = "SOFTWARE\\ODBC\\ODBC.INI\\ODBC Data Sources"
         rkest = rg_Reg.OpenSubKey(sKeyName)
-        Names = rkest.GetValueNames
+        Names = If(rkest?.GetValueNames, New String() {})
 
         For Each Name1 In Names
             ListView1.Items.Add(Name1)
         Next
-        rkest.Close()
+        rkest?.Close()
         rg_Reg.Close()
     End Sub
 
@@ -135,9 +135,7 @@ Public Class dsn
         Try
             If ListView1.SelectedItems.Count > 0 Then
                 listItemSeleccionado = ListView1.SelectedItems(0)
-                ' If database is Nothing this throws, and the remaining boxes keep the previous
-                ' selection's values.
-                txtdirectorio.Text = listItemSeleccionado.database.ToString
+                txtdirectorio.Text = listItemSeleccionado.database
                 ' User and password overwrite the boxes only when present, while server always
                 ' does.
                 If listItemSeleccionado.user IsNot Nothing Then
@@ -160,10 +158,15 @@ Public Class dsn
     ''' gates butConectar.
     ''' </summary>
     Private Sub butProbar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butProbar.Click
+        ' Only a selected system DSN has the details to connect with.
+        If ListView1.SelectedItems.Count = 0 OrElse Not TypeOf ListView1.SelectedItems(0) Is listviewDsn Then
+            conexionValida = False
+            butConectar.Enabled = False
+            Exit Sub
+        End If
         Dim clave As String
         Dim usuario As String
         Dim bd As New OleDbConnection
-        ' A selected item is required, because SelectedItems(0) throws when there is none.
         listItemSeleccionado = CType(ListView1.SelectedItems(0), listviewDsn)
         If txtclave.Text <> "" Then
             clave = txtclave.Text
@@ -175,7 +178,7 @@ Public Class dsn
         Else
             usuario = listItemSeleccionado.user
         End If
-        bd = util.buscarConexion(listItemSeleccionado.tipoBd, listItemSeleccionado.database.ToString, usuario, clave, listItemSeleccionado.server)
+        bd = util.buscarConexion(listItemSeleccionado.tipoBd, listItemSeleccionado.database, usuario, clave, listItemSeleccionado.server)
         If bd IsNot Nothing Then
             panelGrabar.Visible = True
             butConectar.Enabled = True
@@ -199,12 +202,13 @@ Public Class dsn
             Dim dbu As New dbUtilAccess
             Try
 
-                ' Each later step has its own Try, so a failure here still lets the project file
-                ' be written with whatever was loaded.
+                ' A failure here is shown and nothing is written; each later step has its own Try.
                 bd = util.buscarConexion(proyectoActual.tipoBd, txtdirectorio.Text, txtusuario.Text, txtclave.Text, txtServidor.Text)
                 cargarTablasProyectoActual(bd)
 
             Catch ex As Exception
+                MsgBox("No se han podido leer las tablas: " & ex.Message)
+                Exit Sub
             End Try
 
 
@@ -240,6 +244,7 @@ Public Class dsn
 
             Try
                 dbu.getForeignKeysForProyect(bd)
+                bd.Close()
             Catch ex As Exception
 
             End Try
@@ -248,17 +253,18 @@ Public Class dsn
                 Dim xmlSer As New XmlSerializer(GetType(proyectos))
                 ' FileMode.Create overwrites an existing project of the same name. A name with
                 ' invalid path characters throws, and nothing is saved.
-                Dim fs As New FileStream(Path.Combine(util.ubicacionProyectos, proyectoActual.nombre & ".proy"), FileMode.Create)
-                xmlSer.Serialize(fs, proyectoActual)
-                fs.Close()
+                Using fs As New FileStream(Path.Combine(util.ubicacionProyectos, proyectoActual.nombre & ".proy"), FileMode.Create)
+                    xmlSer.Serialize(fs, proyectoActual)
+                End Using
 
             Catch ex As Exception
-
+                MsgBox("No se ha podido guardar el proyecto: " & ex.Message)
+                Exit Sub
             End Try
 
         End If
-        ' The dialog closes whether or not the test passed or the save succeeded. conexionValida
-        ' shows which path was taken.
+        ' The dialog closes when the test did not pass, or once the project is saved.
+        ' conexionValida shows which path was taken.
         Me.Close()
     End Sub
 
@@ -312,7 +318,7 @@ Public Class dsn
                     Dim rf As String = tablaDatos.Rows(i)("DATA_TYPE").ToString
                     ' DATA_TYPE holds the OLE DB type code, compared here as text. Any code not
                     ' listed maps to cadena.
-                    If rf = "129" OrElse rf = "130" OrElse rf = "7" Then
+                    If rf = "129" OrElse rf = "130" Then
                         campox.tipo = briraren.dataTypes.dataType.cadena
 
                     ElseIf rf = "3" Then
@@ -324,7 +330,7 @@ Public Class dsn
                     ElseIf rf = "5" Then
                         campox.tipo = briraren.dataTypes.dataType.doble
 
-                    ElseIf rf = "135" Then
+                    ElseIf rf = "135" OrElse rf = "7" Then
                         campox.tipo = briraren.dataTypes.dataType.fecha
                     ElseIf rf = "11" Then
                         campox.tipo = briraren.dataTypes.dataType.booleano
@@ -365,7 +371,7 @@ Public Class dsn
                 End Try
 
                 Try
-                    campox.decimals = sf.Entero(tablaDatos.Rows(i)("NUMERIC_PRECISION"))
+                    campox.decimals = sf.Entero(tablaDatos.Rows(i)("NUMERIC_SCALE"))
                 Catch ex As Exception
 
                 End Try

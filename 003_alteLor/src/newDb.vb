@@ -256,14 +256,14 @@ Public Class newDb
         proyectoActual.tipoBd = ldb.SelectedIndex
         Try
             Dim x As New Xml.Serialization.XmlSerializer(GetType(briraren.proyectos))
-            ' FileMode.Create overwrites any project file with the same name. Any failure while
-            ' writing is ignored, and the parent list is reloaded and the dialog closed either
-            ' way.
+            ' FileMode.Create overwrites any project file with the same name. A failure while
+            ' writing is logged and the dialog stays open.
             Dim fs As New System.IO.FileStream(System.IO.Path.Combine(ubicacionProyectos, proyectoActual.nombre + ".proy"), System.IO.FileMode.Create)
             x.Serialize(fs, proyectoActual)
             fs.Close()
         Catch ex As Exception
-
+            cambiarTexto("No se ha podido guardar el proyecto: " & ex.Message)
+            Exit Sub
         End Try
 
         ' padre must hold a Form1, or DirectCast throws InvalidCastException.
@@ -272,9 +272,6 @@ Public Class newDb
     End Sub
 
     Private Sub butDirectorio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDirectorio.Click
-        ' The dialog result is not checked, so cancelling puts the dialog's current FileName into
-        ' the box.
-        OpenFileDialog1.ShowDialog()
-        txtDatabase.Text = OpenFileDialog1.FileName
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then txtDatabase.Text = OpenFileDialog1.FileName
     End Sub
 End Class

@@ -143,6 +143,7 @@ Public Class util
         Else
           MsgBox("Selecciona algun campo..")
         End If
+        s.Dispose()
         s = Nothing
       End If
     Next
@@ -193,7 +194,7 @@ Public Class util
     End Try
   End Function
 
-  Public Shared Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByVal ErrInfo As String = "") As Boolean
+  Public Shared Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByRef ErrInfo As String = "") As Boolean
     Dim bAns As Boolean = False
     Dim objReader As System.IO.StreamWriter
 

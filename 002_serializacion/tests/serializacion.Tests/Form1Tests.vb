@@ -144,7 +144,6 @@ Public Class Form1Tests
     Public Sub dsn_lista_los_origenes_ODBC_y_elegir_uno_llena_sus_campos()
         Const lista As String = "SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources"
         Dim listasNuevas = {Registry.LocalMachine, Registry.CurrentUser}.Where(Function(raiz) raiz.OpenSubKey(lista) Is Nothing).ToList()
-        Registry.CurrentUser.CreateSubKey(lista).Close()
         ' Closing each key writes it out, as an ODBC administrator would have.
         Using origenes = Registry.LocalMachine.CreateSubKey(lista)
             origenes.SetValue("pruebaDsn", "MySQL ODBC 3.51 Driver")
@@ -157,6 +156,7 @@ Public Class Form1Tests
             origen.SetValue("PWD", "secreto")
         End Using
         Try
+            ' Without a list of user data sources, as on this machine, the dialog still opens.
             Using d As New dsn
                 d.Show()
                 Dim elegido = d.ListView1.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "pruebaDsn")
@@ -167,11 +167,24 @@ Public Class Form1Tests
                 Assert.Equal("backend", d.txtusuario.Text)
                 Assert.Equal("secreto", d.txtclave.Text)
             End Using
+
+            ' A user data source has only its name, so testing it, or nothing, connects to nothing.
+            Using origenes = Registry.CurrentUser.CreateSubKey(lista)
+                origenes.SetValue("usuarioDsn", "MySQL ODBC 3.51 Driver")
+            End Using
+            Using d As New dsn
+                d.Show()
+                d.butProbar.PerformClick()
+                d.ListView1.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "usuarioDsn").Selected = True
+                d.butProbar.PerformClick()
+                Assert.False(d.butConectar.Enabled)
+            End Using
         Finally
             Registry.LocalMachine.OpenSubKey(lista, True).DeleteValue("pruebaDsn")
             Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\ODBC\ODBC.INI\pruebaDsn")
+            Registry.CurrentUser.OpenSubKey(lista, True)?.DeleteValue("usuarioDsn", False)
             For Each raiz As RegistryKey In listasNuevas
-                raiz.DeleteSubKeyTree(lista)
+                raiz.DeleteSubKeyTree(lista, False)
             Next
         End Try
     End Sub

@@ -55,6 +55,11 @@ Public Class formsTests
                     log = d.rt1.Text
                     guardarVisible = d.guardar.Visible
                     d.txtNombreProyecto.Text = "prueba"
+                    IO.Directory.Delete(util.ubicacionProyectos)
+                    d.butConectar.PerformClick()
+                    Assert.Contains("No se ha podido guardar el proyecto", d.rt1.Text)
+                    Assert.Equal(DialogResult.None, d.DialogResult)
+                    IO.Directory.CreateDirectory(util.ubicacionProyectos)
                     d.butConectar.PerformClick()
                 End Sub)
 
