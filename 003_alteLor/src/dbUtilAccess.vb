@@ -83,6 +83,7 @@ Public Class dbUtilAccess
                         CType(Me.padre, newDb).rt1.ScrollToCaret()
                     End If
                 Next
+                getTables = True
             Catch ex As Exception
 
             End Try
@@ -115,6 +116,7 @@ Public Class dbUtilAccess
                         End If
                     Next
                 Next
+                GetKeys = True
             Catch ex As Exception
 
             End Try
@@ -143,9 +145,9 @@ Public Class dbUtilAccess
                         cado.nombre = dtRemoto.Rows(x).Item("COLUMN_NAME").ToString
                         Try
                             ' DATA_TYPE arrives as a number and is compared as text. Unknown codes
-                            ' fall back to cadena, the same as 129, 130 and 7.
+                            ' fall back to cadena, the same as 129 and 130.
                             Select Case dtRemoto.Rows(x).Item("DATA_TYPE").ToString
-                                Case "129", "130", "7"
+                                Case "129", "130"
                                     cado.tipo = briraren.dataTypes.dataType.cadena
                                 Case "3"
                                     cado.tipo = briraren.dataTypes.dataType.entero
@@ -153,7 +155,7 @@ Public Class dbUtilAccess
                                     cado.tipo = briraren.dataTypes.dataType.decimalx
                                 Case "5"
                                     cado.tipo = briraren.dataTypes.dataType.doble
-                                Case "135"
+                                Case "135", "7"
                                     cado.tipo = briraren.dataTypes.dataType.fecha
                                 Case "11"
                                     cado.tipo = briraren.dataTypes.dataType.booleano
@@ -199,7 +201,7 @@ Public Class dbUtilAccess
                         End Try
 
                         Try
-                            cado.decimals = sf.Entero(dtRemoto.Rows(x).Item("NUMERIC_PRECISION"))
+                            cado.decimals = sf.Entero(dtRemoto.Rows(x).Item("NUMERIC_SCALE"))
                         Catch ex As Exception
 
                         End Try
@@ -216,6 +218,7 @@ Public Class dbUtilAccess
 
                     Next
                 Next
+                getFields = True
             Catch ex As Exception
 
             End Try
@@ -323,6 +326,7 @@ Public Class dbUtilAccess
                     End Try
                     fkv = Nothing
                 Next
+                getForeignKeysForProyect = True
             Catch ex As Exception
 
             End Try
@@ -345,7 +349,7 @@ Public Class dbUtilAccess
             Try
                 For x = 0 To dtRemoto.Rows.Count - 1
                     tablax = New briraren.tabla
-                    tablax.nombre = dtRemoto.Rows(x).ItemArray(2).ToString
+                    tablax.nombre = dtRemoto.Rows(x).ItemArray(0).ToString
                     tablax.seleccionado = False
                     ctes.proyectoActual.tablas.Add(tablax)
                 Next

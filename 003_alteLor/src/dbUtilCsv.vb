@@ -84,6 +84,7 @@ Public Class dbUtilCsv
                         CType(padre, newDb).rt1.ScrollToCaret()
                     End If
                 Next
+                getTables = True
             Catch ex As Exception
             End Try
         Catch ex As Exception
@@ -113,6 +114,7 @@ Public Class dbUtilCsv
                     End If
                 Next
             Next
+            GetKeys = True
         Catch ex As Exception
         End Try
     End Function
@@ -135,7 +137,7 @@ Public Class dbUtilCsv
                         ' DATA_TYPE is an OLE DB type code compared as text; any code not listed
                         ' falls back to cadena.
                         Select Case schemaTable.Rows(x)("DATA_TYPE").ToString()
-                            Case "129", "130", "7"
+                            Case "129", "130"
                                 campox.tipo = briraren.dataTypes.dataType.cadena
                             Case "3"
                                 campox.tipo = briraren.dataTypes.dataType.entero
@@ -143,7 +145,7 @@ Public Class dbUtilCsv
                                 campox.tipo = briraren.dataTypes.dataType.decimalx
                             Case "5"
                                 campox.tipo = briraren.dataTypes.dataType.doble
-                            Case "135"
+                            Case "135", "7"
                                 campox.tipo = briraren.dataTypes.dataType.fecha
                             Case "11"
                                 campox.tipo = briraren.dataTypes.dataType.booleano
@@ -181,7 +183,7 @@ Public Class dbUtilCsv
                     End Try
 
                     Try
-                        campox.decimals = sf.Entero(schemaTable.Rows(x)("NUMERIC_PRECISION"))
+                        campox.decimals = sf.Entero(schemaTable.Rows(x)("NUMERIC_SCALE"))
                     Catch ex As Exception
                     End Try
                     tablax.campos.Add(campox)
@@ -196,6 +198,7 @@ Public Class dbUtilCsv
 
                 Next
             Next
+            getFields = True
         Catch ex As Exception
         End Try
         ' Keys are looked up only after all fields are loaded, since GetKeys marks entries already
@@ -285,6 +288,7 @@ Public Class dbUtilCsv
                 End Try
                 foreignkx = Nothing
             Next
+            getForeignKeysForProyect = True
         Catch ex As Exception
         End Try
     End Function
@@ -299,7 +303,7 @@ Public Class dbUtilCsv
                 Dim tablax As briraren.tabla
                 For x = 0 To dt.Rows.Count - 1
                     tablax = New briraren.tabla()
-                    tablax.nombre = dt.Rows(x).ItemArray(2).ToString()
+                    tablax.nombre = dt.Rows(x).ItemArray(0).ToString()
                     tablax.seleccionado = False
                     ctes.proyectoActual.tablas.Add(tablax)
                 Next

@@ -86,6 +86,7 @@ Public Class dbUtilExcel
                         CType(padre, newDb).rt1.ScrollToCaret()
                     End If
                 Next
+                getTables = True
             Catch ex As Exception
             End Try
         Catch ex As Exception
@@ -123,6 +124,7 @@ Public Class dbUtilExcel
                     End If
                 Next
             Next
+            GetKeys = True
         Catch ex As Exception
 
         Finally
@@ -147,15 +149,15 @@ Public Class dbUtilExcel
                     Try
                         ' DATA_TYPE is compared as text. Any code not listed falls back to cadena.
                         Select Case dt.Rows(i).Item("DATA_TYPE").ToString()
-                            Case "129", "130", "7"
+                            Case "129", "130"
                                 campox.tipo = briraren.dataTypes.dataType.cadena
                             Case "3"
                                 campox.tipo = briraren.dataTypes.dataType.entero
                             Case "4"
-                                campox.tipo = briraren.dataTypes.dataType.enteroLargo
+                                campox.tipo = briraren.dataTypes.dataType.decimalx
                             Case "5"
                                 campox.tipo = briraren.dataTypes.dataType.doble
-                            Case "135"
+                            Case "135", "7"
                                 campox.tipo = briraren.dataTypes.dataType.fecha
                             Case "11"
                                 campox.tipo = briraren.dataTypes.dataType.booleano
@@ -189,7 +191,7 @@ Public Class dbUtilExcel
                     Catch ex As Exception
                     End Try
                     Try
-                        campox.decimals = sf.Entero(dt.Rows(i)("NUMERIC_PRECISION"))
+                        campox.decimals = sf.Entero(dt.Rows(i)("NUMERIC_SCALE"))
                     Catch ex As Exception
 
                     End Try
@@ -203,6 +205,7 @@ Public Class dbUtilExcel
                     End Try
                 Next
             Next
+            getFields = True
         Catch ex As Exception
 
         Finally
@@ -290,6 +293,7 @@ Public Class dbUtilExcel
 
                 lafkx = Nothing
             Next
+            getForeignKeysForProyect = True
         Catch ex As Exception
 
         Finally
@@ -310,7 +314,7 @@ Public Class dbUtilExcel
                 Dim tabla As briraren.tabla
                 For i = 0 To dt.Rows.Count - 1
                     tabla = New briraren.tabla()
-                    tabla.nombre = dt.Rows(i).ItemArray(2).ToString()
+                    tabla.nombre = dt.Rows(i).ItemArray(0).ToString()
                     tabla.seleccionado = False
                     proyectoActual.tablas.Add(tabla)
                 Next
