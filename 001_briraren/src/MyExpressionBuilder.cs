@@ -1,6 +1,5 @@
 using System;
 using System.CodeDom;
-using System.Runtime.CompilerServices;
 using System.Web.Compilation;
 using System.Web.UI;
 
@@ -34,13 +33,7 @@ namespace briraren
             object parsedData, 
             ExpressionBuilderContext context)
         {
-            // GetObjectValue is applied to both object arguments before the call to the base
-            // method.
-            return base.EvaluateExpression(
-                RuntimeHelpers.GetObjectValue(target), 
-                entry, 
-                RuntimeHelpers.GetObjectValue(parsedData), 
-                context);
+            return base.EvaluateExpression(target, entry, parsedData, context);
         }
         
         /// <summary>

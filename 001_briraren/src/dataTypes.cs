@@ -43,56 +43,39 @@ namespace briraren
         /// </summary>
         public static string dataTypeInTemplate(dataTypes.dataType tipo)
         {
-            string result;
             switch (tipo)
             {
                 case dataTypes.dataType.texto:
-                    result = "string";
-                    break;
+                    return "string";
                 case dataTypes.dataType.cadena:
-                    result = "string";
-                    break;
+                    return "string";
                 case dataTypes.dataType.entero:
-                    result = "integer";
-                    break;
+                    return "integer";
                 case dataTypes.dataType.enteroSingle:
-                    result = "integer";
-                    break;
+                    return "integer";
                 case dataTypes.dataType.enteroLargo:
-                    result = "integer";
-                    break;
+                    return "integer";
                 case dataTypes.dataType.decimalx:
-                    result = "decimal";
-                    break;
+                    return "decimal";
                 case dataTypes.dataType.doble:
-                    result = "double";
-                    break;
+                    return "double";
                 case dataTypes.dataType.fecha:
-                    result = "date";
-                    break;
+                    return "date";
                 case dataTypes.dataType.fechaLarga:
-                    result = "date";
-                    break;
+                    return "date";
                 case dataTypes.dataType.booleano:
-                    result = "boolean";
-                    break;
+                    return "boolean";
                 case dataTypes.dataType.blob:
-                    result = "string";
-                    break;
+                    return "string";
                 case dataTypes.dataType.varchar:
-                    result = "string";
-                    break;
+                    return "string";
                 case dataTypes.dataType.guid:
-                    result = "Guid";
-                    break;
+                    return "Guid";
                 case dataTypes.dataType.moneda:
-                    result = "double";
-                    break;
+                    return "double";
                 default: 
-                    result = null;
-                    break;
+                    return null;
             }
-            return result;
         }
         
         /// <summary>
@@ -101,56 +84,39 @@ namespace briraren
         /// </summary>
         public static string dataTypeInTemplateCS(dataTypes.dataType tipo)
         {
-            string result;
             switch (tipo)
             {
                 case dataTypes.dataType.texto:
-                    result = "string";
-                    break;
+                    return "string";
                 case dataTypes.dataType.cadena:
-                    result = "string";
-                    break;
+                    return "string";
                 case dataTypes.dataType.entero:
-                    result = "int";
-                    break;
+                    return "int";
                 case dataTypes.dataType.enteroSingle:
-                    result = "int";
-                    break;
+                    return "int";
                 case dataTypes.dataType.enteroLargo:
-                    result = "long";
-                    break;
+                    return "long";
                 case dataTypes.dataType.decimalx:
-                    result = "decimal";
-                    break;
+                    return "decimal";
                 case dataTypes.dataType.doble:
-                    result = "double";
-                    break;
+                    return "double";
                 case dataTypes.dataType.fecha:
-                    result = "DateTime";
-                    break;
+                    return "DateTime";
                 case dataTypes.dataType.fechaLarga:
-                    result = "DateTime";
-                    break;
+                    return "DateTime";
                 case dataTypes.dataType.booleano:
-                    result = "bool";
-                    break;
+                    return "bool";
                 case dataTypes.dataType.blob:
-                    result = "string";
-                    break;
+                    return "string";
                 case dataTypes.dataType.varchar:
-                    result = "string";
-                    break;
+                    return "string";
                 case dataTypes.dataType.guid:
-                    result = "Guid";
-                    break;
+                    return "Guid";
                 case dataTypes.dataType.moneda:
-                    result = "double";
-                    break;
+                    return "double";
                 default: 
-                    result = null;
-                    break;
+                    return null;
             }
-            return result;
         }
         
         /// <summary>

@@ -73,8 +73,7 @@ namespace briraren
         }
         
         /// <summary>
-        /// The string fields are set to "" and then overwritten with the arguments, so a null
-        /// argument still leaves that property null; the "" defaults only hold for the
+        /// A null argument leaves that property null; the "" defaults only hold for the
         /// parameterless constructor.
         /// </summary>
         public foreignKey(
@@ -87,15 +86,7 @@ namespace briraren
             bool updatecascade, 
             bool deletecascade)
         {
-            this._nombre = "";
-            this._descripcion = "";
             this._claves = new ArrayList();
-            this._tablaPadre = "";
-            this._campoPadre = "";
-            this._tablaHijo = "";
-            this._campoHijo = "";
-            this._updateCascade = false;
-            this._deleteCascade = false;
             this._nombre = nombrex;
             this._descripcion = descripcionx;
             this._tablaPadre = tablaPadre;

@@ -16,13 +16,12 @@ namespace briraren
     [XmlInclude(typeof(campo))]
     [XmlInclude(typeof(foreignKeyCollection))]
     [XmlInclude(typeof(tabla))]
-    [XmlInclude(typeof(campo))]
     [XmlInclude(typeof(foreignKey))]
     public class proyectos
     {
         /// <summary>
         /// The XmlInclude attributes list the types reachable from this class so XmlSerializer
-        /// knows them up front; campo appears twice, which changes nothing.
+        /// knows them up front.
         /// </summary>
         private int s_idProyectos;
         private string s_nombre;
