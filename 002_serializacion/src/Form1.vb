@@ -41,7 +41,7 @@ Partial Public Class Form1
         ctes.proyectoActual.database = txtdirectorio.Text
 
         Dim fichero As String
-        fichero = New String("")
+        fichero = ""
 
         With SaveFileDialog1
 
@@ -78,7 +78,7 @@ Partial Public Class Form1
         'los datos del proyecto.
 
         Dim fichero As String
-        fichero = New String("")
+        fichero = ""
 
 
         '
@@ -195,7 +195,7 @@ Partial Public Class Form1
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
 
         Dim fichero As String
-        fichero = New String("")
+        fichero = ""
 
         With SaveFileDialog1
 
@@ -387,7 +387,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Function buscarConexion() As OleDbConnection
         Dim par As String
-        par = New String("")
+        par = ""
 
         Dim conn As New OleDbConnection
         Select Case ctes.proyectoActual.tipoBd
@@ -518,7 +518,7 @@ Partial Public Class Form1
         ctes.proyectoActual.database = txtdirectorio.Text
 
         Dim fichero As String
-        fichero = New String("")
+        fichero = ""
 
         ' An empty archivo means the project has not been saved to a file yet.
         fichero = ctes.proyectoActual.archivo
@@ -595,7 +595,7 @@ Partial Public Class Form1
 
         Dim salida As String
 
-        salida = New String("")
+        salida = ""
         Try
             Dim compiler As Artech.TemplateEngine.TemplateCompiler
             compiler = New Artech.TemplateEngine.TemplateCompiler

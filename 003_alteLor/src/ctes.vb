@@ -1,6 +1,6 @@
 Module ctes
     Public host As wwwAspRuntimehost
-    Public extensionProyectos As String = New String(CType("proy", Char()))
+    Public extensionProyectos As String = "proy"
     Public updateProyecto As Boolean = False
     ''' <summary>
     ''' Created with the module, so it is not Nothing unless reassigned.

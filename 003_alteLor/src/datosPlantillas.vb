@@ -7,7 +7,7 @@ Public Class datosPlantillas
     ''' The setters keep whatever they are given, Nothing included, so the empty start holds only
     ''' until the first assignment.
     ''' </summary>
-    Private s_archivo As String = New String(CType("", Char()))
+    Private s_archivo As String = ""
 
     Public Property archivo() As String
         Get
@@ -18,7 +18,7 @@ Public Class datosPlantillas
         End Set
     End Property
 
-    Private s_nombrePlantilla As String = New String(CType("", Char()))
+    Private s_nombrePlantilla As String = ""
 
     Public Property nombrePlantilla() As String
         Get
@@ -29,7 +29,7 @@ Public Class datosPlantillas
         End Set
     End Property
 
-    Private s_tipoSolucion As String = New String(CType("", Char()))
+    Private s_tipoSolucion As String = ""
 
     Public Property tipoSolucion() As String
         Get
@@ -40,7 +40,7 @@ Public Class datosPlantillas
         End Set
     End Property
 
-    Private s_nombrePagina As String = New String(CType("", Char()))
+    Private s_nombrePagina As String = ""
 
     Public Property nombrePagina() As String
         Get
@@ -51,7 +51,7 @@ Public Class datosPlantillas
         End Set
     End Property
 
-    Private s_extensionSalida As String = New String(CType("", Char()))
+    Private s_extensionSalida As String = ""
 
     Public Property extensionSalida() As String
         Get
@@ -62,7 +62,7 @@ Public Class datosPlantillas
         End Set
     End Property
 
-    Private s_directorioArchivo As String = New String(CType("", Char()))
+    Private s_directorioArchivo As String = ""
 
     Public Property directorioArchivo() As String
         Get

@@ -31,7 +31,7 @@ Public Class dbUtilAccess
     Function buscarConexion(ByVal tipoBd As Integer, ByVal directorio As String, ByVal usuario As String, ByVal clave As String, ByVal servidor As String, ByVal puerto As String) As Data.Common.DbConnection
         Dim miConexion As System.Data.OleDb.OleDbConnection
         'Crear conexiones
-        Dim strConexion As String = New String("".ToCharArray)
+        Dim strConexion As String = ""
         Try
             miConexion = New System.Data.OleDb.OleDbConnection
             ' directorio is the database file path, used as the Jet Data Source.
@@ -278,12 +278,12 @@ Public Class dbUtilAccess
                 Dim sb As New Text.StringBuilder
 
                 For x = 0 To schema.Rows.Count - 1
-                    Dim keyconstraint As String = New String("")
-                    Dim keyspadre As String = New String("")
-                    Dim masaleta As String = New String("")
-                    Dim masacampo As String = New String("")
-                    Dim camposkey As String = New String("")
-                    Dim result As String = New String("")
+                    Dim keyconstraint As String = ""
+                    Dim keyspadre As String = ""
+                    Dim masaleta As String = ""
+                    Dim masacampo As String = ""
+                    Dim camposkey As String = ""
+                    Dim result As String = ""
                     Dim fkv As briraren.foreignKey
 
                     Dim actualizarEnCascada As Boolean = False

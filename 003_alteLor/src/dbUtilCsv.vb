@@ -36,7 +36,7 @@ Public Class dbUtilCsv
     ''' check for it.
     ''' </summary>
     Public Function buscarConexion(ByVal tipoBd As Integer, ByVal directorio As String, ByVal usuario As String, ByVal clave As String, ByVal servidor As String, ByVal puerto As String) As DbConnection
-        Dim cnxStr As New String("")
+        Dim cnxStr As String = ""
         Try
             Dim cx As OleDb.OleDbConnection = New OleDb.OleDbConnection()
             cnxStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & directorio & ";Extended Properties=""text;HDR=Yes;FMT=Delimited"""
@@ -248,12 +248,12 @@ Public Class dbUtilCsv
             Dim s As New System.Text.StringBuilder()
             For ssa As Integer = 0 To dt3.Rows.Count - 1
 
-                Dim fkName As String = New String("")
-                Dim pkName As String = New String("")
-                Dim pkTable As String = New String("")
-                Dim pkColumnName As String = New String("")
-                Dim fkTable As String = New String("")
-                Dim fkColumnName As String = New String("")
+                Dim fkName As String = ""
+                Dim pkName As String = ""
+                Dim pkTable As String = ""
+                Dim pkColumnName As String = ""
+                Dim fkTable As String = ""
+                Dim fkColumnName As String = ""
                 Dim onUpdate As Boolean = False
                 Dim onDelete As Boolean = False
 

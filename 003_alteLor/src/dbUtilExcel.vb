@@ -36,7 +36,7 @@ Public Class dbUtilExcel
     Public Function buscarConexion(ByVal tipoBd As Integer, ByVal directorio As String, _
                                    ByVal usuario As String, ByVal clave As String, _
                                    ByVal servidor As String, ByVal puerto As String) As Data.Common.DbConnection
-        Dim conectionString As New String(CType("", Char()))
+        Dim conectionString As String = ""
         Try
             Dim c As New System.Data.OleDb.OleDbConnection
             ' HDR=Yes makes the first sheet row the column names. IMEX=1 reads mixed-type columns
@@ -254,12 +254,6 @@ Public Class dbUtilExcel
 
             For j As Integer = 0 To dt.Rows.Count - 1
                 Dim tablax, tablaReferencia, campoReferencia, constraintName, primaryKeyName, campox As String
-                tablax = New String(CType("", Char()))
-                primaryKeyName = New String(CType("", Char()))
-                tablaReferencia = New String(CType("", Char()))
-                campoReferencia = New String(CType("", Char()))
-                constraintName = New String(CType("", Char()))
-                campox = New String(CType("", Char()))
                 Dim onUpdateCuascade_, onDeleteCascade_ As Boolean
                 onUpdateCuascade_ = False
                 onDeleteCascade_ = False

@@ -92,7 +92,7 @@ Public Class util
   ''' </summary>
   Public Shared Function buscarConexion(ByVal tipoBd As Integer, ByVal directorio As String, ByVal usuario As String, ByVal clave As String, ByVal servidor As String) As System.Data.OleDb.OleDbConnection
 
-    Dim connectionString As String = New String(CType("", Char()))
+    Dim connectionString As String = ""
     Dim objConnection As New System.Data.OleDb.OleDbConnection
 
     Select Case tipoBd
