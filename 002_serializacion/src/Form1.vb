@@ -297,7 +297,7 @@ Partial Public Class Form1
 
                 ' For SQL Server the tables are not read yet; the user has to fill the credentials
                 ' and refresh by hand.
-                Case eTipoBd.sqlSErver
+                Case briraren.dbTypes.dbType.SqlServer
                     MsgBox("Ha elegido una bd Sql server, por tanto tiene que rellenar los campos usuario y clave y pulsar el botón Actualizar.")
                 Case Else
                     refrescarTablas()
@@ -382,7 +382,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Returns a connection that is not yet open; any tipoBd other than access or sqlSErver gets an
+    ''' Returns a connection that is not yet open; any tipoBd other than Access or SqlServer gets an
     ''' empty connection string.
     ''' </summary>
     Private Function buscarConexion() As OleDbConnection
@@ -391,7 +391,7 @@ Partial Public Class Form1
 
         Dim conn As New OleDbConnection
         Select Case ctes.proyectoActual.tipoBd
-            Case eTipoBd.access
+            Case briraren.dbTypes.dbType.Access
 
                 par = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
                        ctes.proyectoActual.database & _
@@ -399,7 +399,7 @@ Partial Public Class Form1
                        ";Password=" & txtclave.Text & ";"
                 conn.ConnectionString = par
 
-            Case eTipoBd.sqlSErver
+            Case briraren.dbTypes.dbType.SqlServer
                 ' This only warns; the connection string is built even with empty fields.
                 If txtusuario.Text = "" Or txtclave.Text = "" Or txtServidor.Text = "" Or txtdirectorio.Text = "" Then
                     MsgBox("Revise los campos usuario, clave, base de datos y servidor")

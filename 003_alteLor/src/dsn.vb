@@ -44,26 +44,26 @@ Public Class dsn
                         ' A Jet DSN with no fil value is handled like Access and reads dbq.
                         If rg_Reg.OpenSubKey(rg_StrName).GetValue("fil") Is Nothing Then
                             ln.ImageIndex = 0
-                            ln.tipoBd = 9
+                            ln.tipoBd = dbTypes.dbType.Access_OleDb
                             ln.database = rg_Reg.OpenSubKey(rg_StrName).GetValue("dbq")
                         Else
                             Select Case rg_Reg.OpenSubKey(rg_StrName).GetValue("fil").ToString
                                 Case "text;"
                                     ln.ImageIndex = 0
-                                    ln.tipoBd = 8
+                                    ln.tipoBd = dbTypes.dbType.TextCsv
                                     ' Text sources use the DefaultDir folder as the database.
                                     ln.database = rg_Reg.OpenSubKey(rg_StrName).GetValue("DefaultDir")
                                 Case "excel 8.0;"
                                     ln.ImageIndex = 0
-                                    ln.tipoBd = 7
+                                    ln.tipoBd = dbTypes.dbType.Excel
                                     ln.database = rg_Reg.OpenSubKey(rg_StrName).GetValue("dbq")
                                 Case "MS Access;"
                                     ln.ImageIndex = 0
-                                    ln.tipoBd = 9
+                                    ln.tipoBd = dbTypes.dbType.Access_OleDb
                                     ln.database = rg_Reg.OpenSubKey(rg_StrName).GetValue("dbq")
                                 Case Else
                                     ln.ImageIndex = 0
-                                    ln.tipoBd = 9
+                                    ln.tipoBd = dbTypes.dbType.Access_OleDb
                                     ln.database = rg_Reg.OpenSubKey(rg_StrName).GetValue("dbq")
                             End Select
 
@@ -76,7 +76,7 @@ Public Class dsn
                 If ln.driver.IndexOf("myodbc3.dll") <> -1 Then
                     Try
                         ln.ImageIndex = 3
-                        ln.tipoBd = 1
+                        ln.tipoBd = dbTypes.dbType.MySql
                         ln.database = rg_Reg.OpenSubKey(rg_StrName).GetValue("DATABASE")
                         ln.password = rg_Reg.OpenSubKey(rg_StrName).GetValue("PWD")
                         ln.server = rg_Reg.OpenSubKey(rg_StrName).GetValue("SERVER")
@@ -87,7 +87,7 @@ Public Class dsn
                 If ln.driver.IndexOf("SQLSRV32.dll") <> -1 Then
                     Try
                         ln.ImageIndex = 1
-                        ln.tipoBd = 0
+                        ln.tipoBd = dbTypes.dbType.SqlServer
                         ' Only the last user is read for SQL Server, so password stays Nothing.
                         ln.user = rg_Reg.OpenSubKey(rg_StrName).GetValue("lastUser")
                         ln.server = rg_Reg.OpenSubKey(rg_StrName).GetValue("Server")
@@ -98,7 +98,7 @@ Public Class dsn
                 If ln.driver.IndexOf("sqlncli.dll") <> -1 Then
                     Try
                         ln.ImageIndex = 1
-                        ln.tipoBd = 0
+                        ln.tipoBd = dbTypes.dbType.SqlServer
                         ln.user = rg_Reg.OpenSubKey(rg_StrName).GetValue("lastUser")
                         ln.server = rg_Reg.OpenSubKey(rg_StrName).GetValue("Server")
                         ln.database = rg_Reg.OpenSubKey(rg_StrName).GetValue("database")

@@ -35,19 +35,19 @@ Public Class newDb
 
     Private Sub ldb_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ldb.SelectedIndexChanged
 
-        ' The case numbers are list positions, so they must follow the order in which ldb was
-        ' filled. Only 0, 1, 3, 7 and 8 have a layout, and every other position shows the
-        ' not-implemented notice.
+        ' ldb lists the dbType names in their order, so a position is the engine's dbType. Only
+        ' SqlServer, MySql, Access, Excel and TextCsv have a layout, and every other engine shows
+        ' the not-implemented notice.
         Select Case ldb.SelectedIndex
 
-            Case Is = 0 'Sql2005
+            Case briraren.dbTypes.dbType.SqlServer
                 txtServidor.Enabled = True
                 txtPuerto.Enabled = True
                 labDatabase.Text = "Database"
                 txtPuerto.Text = "1433"
                 butDirectorio.Enabled = False
                 rt1.Text = " " + System.Environment.NewLine
-            Case Is = 1 'MySql
+            Case briraren.dbTypes.dbType.MySql
                 txtnombre.Text = "Database"
                 txtServidor.Text = "192.168.0.199"
                 txtServidor.Enabled = True
@@ -60,7 +60,7 @@ Public Class newDb
                 rt1.Text = " " + System.Environment.NewLine
             ' The file-based types clear and disable server and port and enable the browse button,
             ' because they connect by path only.
-            Case Is = 3 'ms access
+            Case briraren.dbTypes.dbType.Access
                 txtnombre.Text = "Introduzca un nombre..."
                 txtDatabase.Text = "C:\projects\tizado\data\gencomerciales.mdb"
                 labDatabase.Text = "Path"
@@ -75,7 +75,7 @@ Public Class newDb
                 rt1.Text += " " + System.Environment.NewLine
                 butDirectorio.Enabled = True
 
-            Case Is = 7 'hoja de calculo de Excel
+            Case briraren.dbTypes.dbType.Excel
                 txtnombre.Text = "Introduzca un nombre..."
                 txtDatabase.Text = "C:\prueba.xls"
                 labDatabase.Text = "Path"
@@ -90,7 +90,7 @@ Public Class newDb
                 rt1.Text += " " + System.Environment.NewLine
                 butDirectorio.Enabled = True
 
-            Case Is = 8 'archivos csv
+            Case briraren.dbTypes.dbType.TextCsv
                 txtnombre.Text = "Introduzca un nombre..."
                 txtDatabase.Text = "C:\prueba.csv"
                 labDatabase.Text = "Path"
@@ -137,7 +137,7 @@ Public Class newDb
 
             Try
                 Select Case nRet
-                    Case Is = 0 'sql2005
+                    Case briraren.dbTypes.dbType.SqlServer
 
                         Dim cnn As System.Data.SqlClient.SqlConnection
                         Dim dbu As dbUtilSql2005
@@ -154,7 +154,7 @@ Public Class newDb
                         End If
 
                     ' The MySQL branch reads tables and fields but no foreign keys.
-                    Case Is = 1 'mysql
+                    Case briraren.dbTypes.dbType.MySql
 
                         Dim cnn As MySql.Data.MySqlClient.MySqlConnection
                         Dim dbu As dbUtilMySql
@@ -172,7 +172,7 @@ Public Class newDb
                     ' Access, Excel and CSV read keys through getForeignKeysForProyect, which
                     ' takes only the connection. SQL Server uses getForeignKeys with the database
                     ' name.
-                    Case Is = 3 'ms access
+                    Case briraren.dbTypes.dbType.Access
 
                         Dim cnn As Data.Common.DbConnection
                         Dim dbu As dbUtilAccess
@@ -188,7 +188,7 @@ Public Class newDb
                             dbu.getForeignKeysForProyect(cnn)
                         End If
 
-                    Case Is = 7 'hoja de calculo de Excel
+                    Case briraren.dbTypes.dbType.Excel
                         Dim cnn As Data.Common.DbConnection
                         Dim dbu As dbUtilExcel
 
@@ -203,7 +203,7 @@ Public Class newDb
                             dbu.getForeignKeysForProyect(cnn)
                         End If
 
-                    Case Is = 8 'archivos csv
+                    Case briraren.dbTypes.dbType.TextCsv
                         Dim cnn As Data.Common.DbConnection
                         Dim dbu As dbUtilCsv
                         dbu = New dbUtilCsv

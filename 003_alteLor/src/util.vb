@@ -86,8 +86,8 @@ Public Class util
   End Property
 
   ''' <summary>
-  ''' Opens and returns a connection chosen by tipoBd: 8 text files, 7 Excel, 9 Access, 0 SQL
-  ''' Server, 1 MySQL. Any other value leaves the string empty, so Open fails and the result is
+  ''' Opens and returns a connection chosen by tipoBd: text files, Excel, Access over OLE DB, SQL
+  ''' Server or MySQL. Any other value leaves the string empty, so Open fails and the result is
   ''' Nothing.
   ''' </summary>
   Public Shared Function buscarConexion(ByVal tipoBd As Integer, ByVal directorio As String, ByVal usuario As String, ByVal clave As String, ByVal servidor As String) As System.Data.OleDb.OleDbConnection
@@ -96,17 +96,17 @@ Public Class util
     Dim objConnection As New System.Data.OleDb.OleDbConnection
 
     Select Case tipoBd
-      Case 8
+      Case dbTypes.dbType.TextCsv
         ' Data Source is the folder holding the text files. HDR=Yes takes the first row as column
         ' names, and IMEX=1 reads mixed columns as text.
         connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & directorio & ";Extended Properties=""text;HDR=Yes;IMEX=1"""
-      Case 7
+      Case dbTypes.dbType.Excel
         connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & directorio & ";Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1"""
-      Case 9
+      Case dbTypes.dbType.Access_OleDb
         connectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & directorio & ";User Id=" & usuario & ";Password=" & clave & ";"
-      Case 0
+      Case dbTypes.dbType.SqlServer
         connectionString = "Provider=sqloledb;Data Source= " & servidor & " ;Initial Catalog=" & directorio & ";User ID=" & usuario & ";Password=" & clave & ""
-      Case 1
+      Case dbTypes.dbType.MySql
         ' The MySQL case uses only servidor. The database name is fixed in the string, and
         ' directorio, usuario and clave are ignored.
         connectionString = "Provider=MySQLProv;Data Source:server=" & servidor & ";DB=pandora;"
