@@ -33,7 +33,7 @@ Partial Public Class Form1
         '
         ctes.proyectoActual.nombre = txtnombre.Text
         ctes.proyectoActual.nombreDns = txtDsn.Text
-        ctes.proyectoActual.tipoBd = lo.comboValorSEleccionado2(cmbTipos, eTipoCampo.id)
+        ctes.proyectoActual.tipoBd = lo.comboValorSeleccionado2(cmbTipos, eTipoCampo.id)
         ctes.proyectoActual.usuario = txtusuario.Text
         ctes.proyectoActual.clave = txtclave.Text
         ctes.proyectoActual.servidor = txtServidor.Text
@@ -152,7 +152,7 @@ Partial Public Class Form1
         '
         lvProyectos.Items.Clear()
         Dim fichero As String
-        ' Files that cannot be deserialized as lb.proyectos are skipped without notice.
+        ' Files that cannot be deserialized as briraren.proyectos are skipped without notice.
         For Each fichero In System.IO.Directory.GetFiles(ubicacionProyectos, "*." & ctes.extensionProyectos)
             Dim proyecto As New briraren.proyectos
             Try
@@ -510,7 +510,7 @@ Partial Public Class Form1
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         ctes.proyectoActual.nombre = txtnombre.Text
         ctes.proyectoActual.nombreDns = txtDsn.Text
-        ctes.proyectoActual.tipoBd = lo.comboValorSEleccionado2(cmbTipos, eTipoCampo.id)
+        ctes.proyectoActual.tipoBd = lo.comboValorSeleccionado2(cmbTipos, eTipoCampo.id)
         ctes.proyectoActual.usuario = txtusuario.Text
         ctes.proyectoActual.clave = txtclave.Text
         ctes.proyectoActual.servidor = txtServidor.Text

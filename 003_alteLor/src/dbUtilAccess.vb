@@ -237,7 +237,7 @@ Public Class dbUtilAccess
         ' plus Nombre, the results are "Id,Nombre", "Nombre", "Id", and the template type, a
         ' space, "Idx" and a trailing space.
         Dim listaTodosLosCampos As New ArrayList
-        Dim listasoloelementosnojey As New ArrayList
+        Dim listaTodosLosCamposSinCamposClave As New ArrayList
 
         Dim listaSoloCamposClave As New ArrayList
         Dim listaParametroCamposClave As New ArrayList
@@ -249,17 +249,17 @@ Public Class dbUtilAccess
                     listaSoloCamposClave.Add(cado.nombre)
                     listaParametroCamposClave.Add(briraren.dataTypes.dataTypeInTemplateCS(cado.tipo) & " " & cado.nombre & "x ")
                 Else
-                    listasoloelementosnojey.Add(cado.nombre)
+                    listaTodosLosCamposSinCamposClave.Add(cado.nombre)
                 End If
             Next
             tablax.listaTodosLosCampos = String.Join(",", CType(listaTodosLosCampos.ToArray(GetType(String)), String()))
-            tablax.listaTodosLosCamposSinCamposClave = String.Join(",", CType(listasoloelementosnojey.ToArray(GetType(String)), String()))
+            tablax.listaTodosLosCamposSinCamposClave = String.Join(",", CType(listaTodosLosCamposSinCamposClave.ToArray(GetType(String)), String()))
             tablax.listaSoloCamposClave = String.Join(",", CType(listaSoloCamposClave.ToArray(GetType(String)), String()))
             tablax.listaParametroCamposClave = String.Join(",", CType(listaParametroCamposClave.ToArray(GetType(String)), String()))
             ' Without these Clear calls, each table's lists would also carry the names of every
             ' earlier table.
             listaTodosLosCampos.Clear()
-            listasoloelementosnojey.Clear()
+            listaTodosLosCamposSinCamposClave.Clear()
             listaSoloCamposClave.Clear()
             listaParametroCamposClave.Clear()
         Next
@@ -280,24 +280,21 @@ Public Class dbUtilAccess
                 For x = 0 To schema.Rows.Count - 1
                     Dim keyconstraint As String = ""
                     Dim keyspadre As String = ""
-                    Dim masaleta As String = ""
-                    Dim masacampo As String = ""
-                    Dim camposkey As String = ""
-                    Dim result As String = ""
+                    Dim tablaPadre As String = ""
+                    Dim campoPadre As String = ""
+                    Dim tablaHijo As String = ""
+                    Dim campoHijo As String = ""
                     Dim fkv As briraren.foreignKey
 
                     Dim actualizarEnCascada As Boolean = False
                     Dim borrarEnCascada As Boolean = False
 
                     keyconstraint = schema.Rows(x).Item("FK_NAME").ToString
-                    ' The variable names do not match their contents: camposkey holds the
-                    ' referencing table and result its column. The constructor takes them in this
-                    ' order.
                     keyspadre = schema.Rows(x).Item("PK_NAME").ToString
-                    masaleta = schema.Rows(x).Item("PK_TABLE_NAME").ToString
-                    masacampo = schema.Rows(x).Item("PK_COLUMN_NAME").ToString
-                    camposkey = schema.Rows(x).Item("FK_TABLE_NAME").ToString
-                    result = schema.Rows(x).Item("FK_COLUMN_NAME").ToString
+                    tablaPadre = schema.Rows(x).Item("PK_TABLE_NAME").ToString
+                    campoPadre = schema.Rows(x).Item("PK_COLUMN_NAME").ToString
+                    tablaHijo = schema.Rows(x).Item("FK_TABLE_NAME").ToString
+                    campoHijo = schema.Rows(x).Item("FK_COLUMN_NAME").ToString
 
                     ' This is a case-sensitive substring test. Any rule without "CASCADE",
                     ' including an empty one, leaves the flag False.
@@ -313,7 +310,7 @@ Public Class dbUtilAccess
                         Case Else
                     End Select
 
-                    fkv = New briraren.foreignKey(keyconstraint, keyspadre, masaleta, masacampo, camposkey, result, actualizarEnCascada, borrarEnCascada)
+                    fkv = New briraren.foreignKey(keyconstraint, keyspadre, tablaPadre, campoPadre, tablaHijo, campoHijo, actualizarEnCascada, borrarEnCascada)
                     ctes.proyectoActual.foreignKeys.Add(fkv)
 
                     Try

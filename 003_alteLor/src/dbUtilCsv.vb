@@ -207,33 +207,33 @@ Public Class dbUtilCsv
             GetKeys(conexion, tablita)
         Next
         Dim nombres As New ArrayList
-        Dim nombres2 As ArrayList = New ArrayList()
-        Dim nombres3 As New ArrayList
-        Dim nombresTypos As New ArrayList
+        Dim nombresSinClave As ArrayList = New ArrayList()
+        Dim nombresClave As New ArrayList
+        Dim parametrosClave As New ArrayList
         ' Example: fields id (key), name and age give "id,name,age", "name,age", "id" and a
         ' parameter list of the template type, a space and "idx ".
         For Each tabla1 As briraren.tabla In ctes.proyectoActual.tablas
             For Each campito As briraren.campo In tabla1.campos
                 nombres.Add(campito.nombre)
                 If campito.isKey Then
-                    nombres3.Add(campito.nombre)
-                    nombresTypos.Add(briraren.dataTypes.dataTypeInTemplateCS(campito.tipo) & " " & campito.nombre & "x ")
+                    nombresClave.Add(campito.nombre)
+                    parametrosClave.Add(briraren.dataTypes.dataTypeInTemplateCS(campito.tipo) & " " & campito.nombre & "x ")
                 Else
-                    nombres2.Add(campito.nombre)
+                    nombresSinClave.Add(campito.nombre)
                 End If
             Next
             ' ToArray(GetType(String)) gives String.Join the String array it requires; an empty
             ' list gives an empty string.
             tabla1.listaTodosLosCampos = String.Join(",", nombres.ToArray(GetType(String)))
-            tabla1.listaTodosLosCamposSinCamposClave = String.Join(",", nombres2.ToArray(GetType(String)))
-            tabla1.listaSoloCamposClave = String.Join(",", nombres3.ToArray(GetType(String)))
-            tabla1.listaParametroCamposClave = String.Join(",", nombresTypos.ToArray(GetType(String)))
+            tabla1.listaTodosLosCamposSinCamposClave = String.Join(",", nombresSinClave.ToArray(GetType(String)))
+            tabla1.listaSoloCamposClave = String.Join(",", nombresClave.ToArray(GetType(String)))
+            tabla1.listaParametroCamposClave = String.Join(",", parametrosClave.ToArray(GetType(String)))
             ' The lists are shared across tables, so they must be emptied here or the next table
             ' would also get this table's names.
             nombres.Clear()
-            nombres2.Clear()
-            nombres3.Clear()
-            nombresTypos.Clear()
+            nombresSinClave.Clear()
+            nombresClave.Clear()
+            parametrosClave.Clear()
         Next
     End Function
 

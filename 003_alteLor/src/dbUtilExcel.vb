@@ -253,20 +253,20 @@ Public Class dbUtilExcel
             Dim dt As DataTable = conn.GetOleDbSchemaTable(Data.OleDb.OleDbSchemaGuid.Foreign_Keys, New Object() {Nothing, Nothing, Nothing})
 
             For j As Integer = 0 To dt.Rows.Count - 1
-                Dim tablax, tablaReferencia, campoReferencia, constraintName, primaryKeyName, campox As String
-                Dim onUpdateCuascade_, onDeleteCascade_ As Boolean
-                onUpdateCuascade_ = False
+                Dim tablaHijo, tablaReferencia, campoReferencia, constraintName, primaryKeyName, campoHijo As String
+                Dim onUpdateCascade_, onDeleteCascade_ As Boolean
+                onUpdateCascade_ = False
                 onDeleteCascade_ = False
                 constraintName = dt.Rows(j).Item("FK_NAME").ToString()
                 primaryKeyName = dt.Rows(j).Item("PK_NAME").ToString()
                 tablaReferencia = dt.Rows(j).Item("PK_TABLE_NAME").ToString()
                 campoReferencia = dt.Rows(j).Item("PK_COLUMN_NAME").ToString()
-                tablax = dt.Rows(j).Item("FK_TABLE_NAME").ToString()
-                campox = dt.Rows(j).Item("FK_COLUMN_NAME").ToString()
+                tablaHijo = dt.Rows(j).Item("FK_TABLE_NAME").ToString()
+                campoHijo = dt.Rows(j).Item("FK_COLUMN_NAME").ToString()
                 ' Any rule text containing "CASCADE" sets the flag. Every other rule, including an
                 ' empty one, leaves it False.
                 If Not dt.Rows(j).Item("UPDATE_RULE").ToString.IndexOf("CASCADE") = -1 Then
-                    onUpdateCuascade_ = True
+                    onUpdateCascade_ = True
                 End If
                 If Not dt.Rows(j).Item("DELETE_RULE").ToString.IndexOf("CASCADE") = -1 Then
                     onDeleteCascade_ = True
@@ -274,7 +274,7 @@ Public Class dbUtilExcel
 
                 Dim lafkx As briraren.foreignKey
                 lafkx = New briraren.foreignKey(constraintName, primaryKeyName, tablaReferencia, campoReferencia _
-                                         , tablax, campox, onUpdateCuascade_, onDeleteCascade_)
+                                         , tablaHijo, campoHijo, onUpdateCascade_, onDeleteCascade_)
                 proyectoActual.foreignKeys.Add(lafkx)
                 Try
                     CType(padre, newDb).rt1.Text += "Encontrada clave foranea " + lafkx.nombre + " en la tabla " + lafkx.tablaPadre + vbCrLf

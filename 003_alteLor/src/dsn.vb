@@ -268,7 +268,7 @@ Public Class dsn
         Me.Close()
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombreProyecto.TextChanged
+    Private Sub txtNombreProyecto_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombreProyecto.TextChanged
 
     End Sub
 

@@ -22,7 +22,7 @@ Public Module lo
     ''' <summary>
     ''' The selected item's id, text or the item itself; with nothing selected, -1, "" or Nothing.
     ''' </summary>
-    Public Function comboValorSEleccionado2(ByVal combo As ComboBox, ByVal tipo As eTipoCampo) As Object
+    Public Function comboValorSeleccionado2(ByVal combo As ComboBox, ByVal tipo As eTipoCampo) As Object
         If combo.SelectedIndex = -1 Then
             Select Case tipo
                 Case eTipoCampo.id

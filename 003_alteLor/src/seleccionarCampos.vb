@@ -15,7 +15,7 @@ Public Class seleccionarCampos
         End If
     End Sub
     Private Sub butAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butAceptar.Click
-        ' Load adds only lb.campo items, so this cast holds.
+        ' Load adds only briraren.campo items, so this cast holds.
         For Each componente As briraren.campo In lCampos.SelectedItems
             camposSeleccionados.Add(componente)
         Next
