@@ -72,7 +72,6 @@ Partial Public Class Form1
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
 
 
-        Dim proyecto As New briraren.proyectos
         '
         'codigo para recuperar proyecto y refrescar
         'los datos del proyecto.
@@ -333,17 +332,13 @@ Partial Public Class Form1
         'codigos para refrescar las tablas y campos en el proyecto y en el treeNode
 
         '
-        Dim conn As New OleDbConnection
-
-        conn = buscarConexion()
+        Dim conn As OleDbConnection = buscarConexion()
 
         'cargar las tablas de la bb.dd. en el proyecto actual
         cargarTablasProyectoActual(conn)
         'cargar los campos de la bd.en el proyecto actual
 
-        Dim tab As New briraren.tabla
-
-        For Each tab In ctes.proyectoActual.tablas
+        For Each tab As briraren.tabla In ctes.proyectoActual.tablas
             ' Clearing first keeps a repeated refresh from adding the same columns twice.
             tab.campos.Clear()
             cargarCamposProyectoActual(conn, tab)
@@ -362,15 +357,13 @@ Partial Public Class Form1
 
         'refrescamos el treeNode
         t1.Nodes.Clear()
-        Dim tabTemp As New briraren.tabla
-        For Each tabTemp In ctes.proyectoActual.tablas
+        For Each tabTemp As briraren.tabla In ctes.proyectoActual.tablas
             Dim tnt As New treeNodeTabla
             tnt.tipoCampo = treeNodeEspecial.tipos.tabla
             tnt.datosTabla = tabTemp
             tnt.Text = tabTemp.nombre
             t1.Nodes.Add(tnt)
-            Dim camposTemp As New briraren.campo
-            For Each camposTemp In tabTemp.campos
+            For Each camposTemp As briraren.campo In tabTemp.campos
                 Dim tnc As New treeNodeCampos
                 tnc.datosCampo = camposTemp
                 tnc.tipoCampo = treeNodeEspecial.tipos.campo
@@ -550,21 +543,17 @@ Partial Public Class Form1
     End Sub
 
     Private Sub t1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles t1.AfterSelect
-        Dim node As New TreeNode
-        node = t1.SelectedNode
+        Dim node As TreeNode = t1.SelectedNode
         Try
-            Dim tna As New treeNodeEspecial
             ' Nodes that are not treeNodeEspecial make the cast throw, and the selection is
             ' ignored.
-            tna = CType(node, treeNodeEspecial)
+            Dim tna As treeNodeEspecial = CType(node, treeNodeEspecial)
             Select Case tna.tipoCampo
                 Case treeNodeEspecial.tipos.tabla
-                    Dim tabla As New briraren.tabla
-                    tabla = CType(node, treeNodeTabla).datosTabla
+                    Dim tabla As briraren.tabla = CType(node, treeNodeTabla).datosTabla
                     Me.p1.SelectedObject = tabla
                 Case treeNodeEspecial.tipos.campo
-                    Dim campo As New briraren.campo
-                    campo = CType(node, treeNodeCampos).datosCampo
+                    Dim campo As briraren.campo = CType(node, treeNodeCampos).datosCampo
                     Me.p1.SelectedObject = campo
             End Select
 
@@ -597,9 +586,7 @@ Partial Public Class Form1
 
         salida = ""
         Try
-            Dim compiler As Artech.TemplateEngine.TemplateCompiler
-            compiler = New Artech.TemplateEngine.TemplateCompiler
-            compiler = Artech.TemplateEngine.TemplateUtil.GetCompiler(archivo)
+            Dim compiler As Artech.TemplateEngine.TemplateCompiler = Artech.TemplateEngine.TemplateUtil.GetCompiler(archivo)
             compiler.Compile()
 
             ' Compile errors do not stop the rendering below.
@@ -612,12 +599,8 @@ Partial Public Class Form1
                 Next
             End If
 
-            Dim template As Artech.TemplateEngine.Template
-            template = New Artech.TemplateEngine.Template
-            template = compiler.CreateInstance()
-            Dim template_table As Artech.Helper.PropertyTable
-            template_table = New Artech.Helper.PropertyTable
-            template_table = compiler.GetPropertiesObject()
+            Dim template As Artech.TemplateEngine.Template = compiler.CreateInstance()
+            Dim template_table As Artech.Helper.PropertyTable = compiler.GetPropertiesObject()
             template_table.Item("Namespace") = "xxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxx"
             ' Templates reach the current project through the property named "proyecto".
             template_table.Item("proyecto") = ctes.proyectoActual

@@ -56,7 +56,7 @@ Public Class dbUtilAccess
         End Try
     End Function
     Function getTables(ByRef conexion As OleDb.OleDbConnection, ByVal database As String, ByVal mostrarLog As Boolean) As Boolean
-        Dim x, cont As Integer
+        Dim x As Integer
         Dim dtRemoto As DataTable
         Dim tablax As briraren.tabla
         Try
@@ -94,7 +94,7 @@ Public Class dbUtilAccess
     End Function
     Function GetKeys(ByVal conn As System.Data.OleDb.OleDbConnection, ByVal tablax As briraren.tabla) As Boolean
         Try
-            Dim x, cont As Integer
+            Dim x As Integer
             Dim dtRemoto As DataTable
             Dim cado As briraren.campo
             Try
@@ -126,7 +126,7 @@ Public Class dbUtilAccess
         End Try
     End Function
     Function getFields(ByRef conexion As OleDb.OleDbConnection, ByVal database As String, ByVal mostrarLog As Boolean) As Boolean
-        Dim x, cont As Integer
+        Dim x As Integer
         Dim dtRemoto As DataTable
         Dim tablax As briraren.tabla
         Dim cado As briraren.campo
@@ -226,7 +226,6 @@ Public Class dbUtilAccess
         Catch ex As Exception
 
         End Try
-        Dim cont2 As Integer
         ' Keys are matched against tablax.campos, so this must run after every table's fields are
         ' loaded. It sits outside the Try, so it still runs if field loading stopped early.
         For Each tablax In ctes.proyectoActual.tablas
@@ -275,7 +274,6 @@ Public Class dbUtilAccess
                 ' With no restrictions this reads every foreign key in the file. Each row is one
                 ' column pair, so a multi-column key gives several entries with the same FK_NAME.
                 schema = conn.GetOleDbSchemaTable(OleDb.OleDbSchemaGuid.Foreign_Keys, New Object() {Nothing, Nothing, Nothing})
-                Dim sb As New Text.StringBuilder
 
                 For x = 0 To schema.Rows.Count - 1
                     Dim keyconstraint As String = ""
@@ -337,7 +335,7 @@ Public Class dbUtilAccess
     ''' clearing it, and any failure is swallowed.
     ''' </summary>
     Public Shared Function getDatabases(ByRef con As Common.DbConnection)
-        Dim x, cont As Integer
+        Dim x As Integer
         Dim dtRemoto As DataTable
         Dim tablax As briraren.tabla
         Try

@@ -245,7 +245,6 @@ Public Class dbUtilCsv
 
             Dim dt3 As DataTable = conn.GetOleDbSchemaTable(System.Data.OleDb.OleDbSchemaGuid.Foreign_Keys, New Object() {Nothing, Nothing, Nothing})
 
-            Dim s As New System.Text.StringBuilder()
             For ssa As Integer = 0 To dt3.Rows.Count - 1
 
                 Dim fkName As String = ""

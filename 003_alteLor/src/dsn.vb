@@ -166,7 +166,7 @@ Public Class dsn
         End If
         Dim clave As String
         Dim usuario As String
-        Dim bd As New OleDbConnection
+        Dim bd As OleDbConnection
         listItemSeleccionado = CType(ListView1.SelectedItems(0), listviewDsn)
         If txtclave.Text <> "" Then
             clave = txtclave.Text
@@ -197,8 +197,7 @@ Public Class dsn
             proyectoActual.servidor = txtServidor.Text
             proyectoActual.nombre = txtNombreProyecto.Text
             proyectoActual.tipoBd = listItemSeleccionado.tipoBd
-            Dim bd As New OleDbConnection
-            Dim Registro As New briraren.tabla
+            Dim bd As OleDbConnection
             Dim dbu As New dbUtilAccess
             Try
 

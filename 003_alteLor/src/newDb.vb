@@ -129,14 +129,12 @@ Public Class newDb
         Dim correcto As Boolean
         correcto = True
         ' With no item selected the index is -1, so no connection is attempted.
-        If sf.Entero(ldb.SelectedIndex) >= 0 Then
-            Dim nRet As Integer
-            nRet = sf.Entero(ldb.SelectedIndex)
+        If ldb.SelectedIndex >= 0 Then
             ' The project name is prefilled from the connection name before the test runs.
             txtNombreProyecto.Text = txtnombre.Text
 
             Try
-                Select Case nRet
+                Select Case ldb.SelectedIndex
                     Case briraren.dbTypes.dbType.SqlServer
 
                         Dim cnn As System.Data.SqlClient.SqlConnection
@@ -144,7 +142,7 @@ Public Class newDb
 
                         dbu = New dbUtilSql2005
                         dbu.padre = Me
-                        cnn = dbu.buscarConexion(sf.Entero(ldb.SelectedIndex), txtDatabase.Text, txtUsuario.Text, txtClave.Text, txtServidor.Text, txtPuerto.Text)
+                        cnn = dbu.buscarConexion(ldb.SelectedIndex, txtDatabase.Text, txtUsuario.Text, txtClave.Text, txtServidor.Text, txtPuerto.Text)
                         If cnn Is Nothing Then
                             correcto = False
                         Else
@@ -161,7 +159,7 @@ Public Class newDb
 
                         dbu = New dbUtilMySql
                         dbu.padre = Me
-                        cnn = dbu.buscarConexion(sf.Entero(ldb.SelectedIndex), txtDatabase.Text, txtUsuario.Text, txtClave.Text, txtServidor.Text, txtPuerto.Text)
+                        cnn = dbu.buscarConexion(ldb.SelectedIndex, txtDatabase.Text, txtUsuario.Text, txtClave.Text, txtServidor.Text, txtPuerto.Text)
                         If cnn Is Nothing Then
                             correcto = False
                         Else
@@ -179,7 +177,7 @@ Public Class newDb
 
                         dbu = New dbUtilAccess
                         dbu.padre = Me
-                        cnn = dbu.buscarConexion(sf.Entero(ldb.SelectedIndex), txtDatabase.Text, txtUsuario.Text, txtClave.Text, txtServidor.Text, txtPuerto.Text)
+                        cnn = dbu.buscarConexion(ldb.SelectedIndex, txtDatabase.Text, txtUsuario.Text, txtClave.Text, txtServidor.Text, txtPuerto.Text)
                         If cnn Is Nothing Then
                             correcto = False
                         Else
@@ -194,7 +192,7 @@ Public Class newDb
 
                         dbu = New dbUtilExcel
                         dbu.padre = Me
-                        cnn = dbu.buscarConexion(sf.Entero(ldb.SelectedIndex), txtDatabase.Text, txtUsuario.Text, txtClave.Text, txtServidor.Text, txtPuerto.Text)
+                        cnn = dbu.buscarConexion(ldb.SelectedIndex, txtDatabase.Text, txtUsuario.Text, txtClave.Text, txtServidor.Text, txtPuerto.Text)
                         If cnn Is Nothing Then
                             correcto = False
                         Else
@@ -215,7 +213,7 @@ Public Class newDb
                         Dim pos As Integer = txtDatabase.Text.LastIndexOf("\")
                         Dim tabla As String = txtDatabase.Text.Substring(pos + 1, txtDatabase.Text.Length - pos - 1)
                         Dim ruta As String = txtDatabase.Text.Substring(0, pos + 1)
-                        cnn = dbu.buscarConexion(sf.Entero(ldb.SelectedIndex), ruta, txtUsuario.Text, txtClave.Text, txtServidor.Text, txtPuerto.Text)
+                        cnn = dbu.buscarConexion(ldb.SelectedIndex, ruta, txtUsuario.Text, txtClave.Text, txtServidor.Text, txtPuerto.Text)
                         If cnn Is Nothing Then
                             correcto = False
                         Else
